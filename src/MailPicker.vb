@@ -1,0 +1,52 @@
+Public Class MailPicker
+    Private DEC As New Declares
+
+    ''' <summary>
+    ''' A cancelled dialog leaves FileName empty, which clears the text box.
+    ''' </summary>
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
+
+        Dim OFD As New OpenFileDialog
+
+        With OFD
+            .DefaultExt = ".exe"
+            .Filter = "Executable (*.exe)|*.exe"
+            .FilterIndex = 1
+            .InitialDirectory = "C:\program files\"
+            .Multiselect = False
+            .Title = "Find Email Client"
+            .ShowDialog()
+        End With
+
+        txtClient.Text = OFD.FileName
+
+    End Sub
+
+    Private Sub MailPicker_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+
+        ' Disabled so the path can only be set through Browse.
+        txtClient.Enabled = False
+
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+
+        ' The value is saved before the empty check, so an empty choice still overwrites the
+        ' stored client.
+        My.Computer.Registry.SetValue(DEC.AppRegKey, "Mail Client", txtClient.Text)
+        Me.Hide()
+        If txtClient.Text <> "" Then
+            ' Throws if the path cannot be started. The form is already hidden but not yet closed
+            ' when that happens.
+            Process.Start(txtClient.Text)
+        End If
+        Me.Close()
+
+    End Sub
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+
+        Me.Close()
+
+    End Sub
+End Class

@@ -1,0 +1,56 @@
+Partial Class Main
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuDshortcut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSoptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMoptions As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuVwSource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFnd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSall As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSErrors As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem36 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFvr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAdd2Fvr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMFvr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIFvr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuExFvr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuVcommands As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuR2Me As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator14 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuA2BL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSBL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSBA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuScr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUSB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuIEsecr As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRDL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRAX As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuBpopups As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAbt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsB As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsS As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsH As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator15 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsFa As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsE As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsP As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsSa As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsOp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsFF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsHF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCC As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsCk As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents cboAddy As System.Windows.Forms.ToolStripComboBox
+End Class
