@@ -122,6 +122,33 @@ Public Class AppSubsAndFunctions
         My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\blacklist.dat", URL & ",", True)
     End Sub
 
+    ''' <summary>
+    ''' Opens url in a new, selected tab. The tab page and its browser share a new Tag number, which
+    ''' RemoveTab and GetCurrentBrowser match on. An empty url opens a blank page.
+    ''' </summary>
+    Public Sub NewTabPage(ByVal url As String)
+        X += 1
+        Dim tp As New TabPage
+        Dim wb As New AxSHDocVw.AxWebBrowser
+        tp.Tag = X
+        wb.Tag = X
+        wb.Silent = Not Main.mnuSErrors.Checked
+        AddHandler wb.ProgressChange, AddressOf Main.w_ProgressChange
+        AddHandler wb.BeforeNavigate2, AddressOf Main.w_BeforeNavigate2
+        AddHandler wb.NavigateComplete2, AddressOf Main.w_NavigateComplete2
+        AddHandler wb.DocumentComplete, AddressOf Main.w_DocumentComplete
+        AddHandler wb.NewWindow2, AddressOf Main.w_NewWindow2
+        AddHandler wb.SetSecureLockIcon, AddressOf Main.WB_SetSecureLockIcon
+        tp.Controls.Add(wb)
+        Misc.DEC.tpArray.Add(tp)
+        BArray.Add(wb)
+        Main.ctlTab.TabPages.Add(tp)
+        Main.ctlTab.SelectedTab = tp
+        Main.ctxCloseTab.Enabled = Main.ctlTab.TabPages.Count > 1
+        If url = "" Then url = "about:blank"
+        wb.Navigate(url)
+    End Sub
+
     Public Sub RemoveTab(ByVal oTag As Integer)
         ' Every tab page with a matching Tag is removed. The loop walks tpArray, not TabPages, so
         ' removing pages does not disturb it.
@@ -178,9 +205,9 @@ Public Class AppSubsAndFunctions
         Try
             Files = Directory.GetFiles(System.Environment.GetFolderPath(System.Environment.SpecialFolder.Cookies))
             For Each cookieFile As String In Files
-                ' Compare mode 1 is case-insensitive text compare. The match is anywhere in the
+                ' CompareMethod.Text is a case-insensitive compare. The match is anywhere in the
                 ' path, not only at the end.
-                If InStr(cookieFile, ".txt", 1) Then
+                If InStr(cookieFile, ".txt", CompareMethod.Text) Then
                     File.Delete(cookieFile)
                 End If
             Next cookieFile
@@ -191,12 +218,13 @@ Public Class AppSubsAndFunctions
         End Try
     End Sub
 
-    Public Sub DeleteCache()
+    ' Deletes the files of the Internet cache, or of the folder given (the History folder on exit).
+    Public Sub DeleteCache(Optional ByVal Folder As Environment.SpecialFolder = Environment.SpecialFolder.InternetCache)
         Dim Files() As String
         Try
-            Files = Directory.GetFiles(System.Environment.GetFolderPath(System.Environment.SpecialFolder.InternetCache))
+            Files = Directory.GetFiles(System.Environment.GetFolderPath(Folder))
             For Each cacheFile As String In Files
-                If InStr(cacheFile, "/", 1) Then
+                If InStr(cacheFile, "/", CompareMethod.Text) Then
                     File.Delete(cacheFile)
                 End If
             Next cacheFile

@@ -3,15 +3,32 @@ Option Explicit On
 Imports System.Windows.Forms
 
 Public Class Hearing
+    Private WithEvents RecoContext As SpeechLib.SpSharedRecoContextClass
+
+    ''' <summary>
+    ''' Creates the recognition context and its dictation grammar and turns dictation on. From then
+    ''' on Speech On Browser Actions can be chosen.
+    ''' </summary>
+    Public Sub StartListening()
+        RecoContext = New SpeechLib.SpSharedRecoContextClass
+        DEC.Grammar = RecoContext.CreateGrammar()
+        DEC.Grammar.DictationLoad()
+        DEC.Grammar.DictationSetState(SpeechLib.SpeechRuleState.SGDSActive)
+        DEC.VoiceEnabled = True
+        Main.mnuSBA.Enabled = True
+    End Sub
+
     Public Sub StopListening()
-        DEC.Grammar.DictationSetState(False)
+        ' Nothing to switch off when listening never started (UseTTS was cancelled).
+        DEC.Grammar?.DictationSetState(False)
+        DEC.VoiceEnabled = False
     End Sub
 
     ''' <summary>
     ''' Recognized text is lowercased before matching, so the recognizer's casing does not matter.
     ''' The empty Catch ignores any failure in a command, and the remaining steps do not run.
     ''' </summary>
-    Private Sub RecoContext_Recognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal RecognitionType As SpeechLib.SpeechRecognitionType, ByVal Result As SpeechLib.ISpeechRecoResult)
+    Private Sub RecoContext_Recognition(ByVal StreamNumber As Integer, ByVal StreamPosition As Object, ByVal RecognitionType As SpeechLib.SpeechRecognitionType, ByVal Result As SpeechLib.ISpeechRecoResult) Handles RecoContext.Recognition
         Try
 
             Dim strWild As String

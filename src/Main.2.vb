@@ -35,7 +35,7 @@ Partial Public Class Main
     End Sub
 
 
-    Private Sub mnuDeleteCookies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDeleteCookies_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDCookies.Click, tsCk.Click
         If DEC.SOBA = True Then SPK.Speak("deleting cookies")
         ASF.DeleteCookies()
     End Sub
@@ -48,18 +48,18 @@ Partial Public Class Main
     End Sub
 
     Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPr.Click, _
-    tsP.Click
+    tsP.Click, mnuPrint.Click
         If DEC.SOBA = True Then SPK.Speak("print")
 
         Print()
     End Sub
-    Private Sub mnuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPprv.Click
+    Private Sub mnuPrintPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPprv.Click, mnuPrintPreview.Click
         If DEC.SOBA = True Then SPK.Speak("print preview")
 
         PrintPreview()
 
     End Sub
-    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEx.Click
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEx.Click, mnuExit.Click
         If DEC.SOBA = True Then SPK.Speak("exiting application")
 
         End
@@ -118,7 +118,7 @@ Partial Public Class Main
 
         DesktopShortcut()
     End Sub
-    Private Sub mnuOpenLocalFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOLF.Click
+    Private Sub mnuOpenLocalFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOLF.Click, tsOp.Click
         If DEC.SOBA = True Then SPK.Speak("open file")
 
         Dim fbox As New OpenFileDialog
@@ -185,7 +185,7 @@ Partial Public Class Main
             ' Each FEATURE_* key under FeatureControl holds one value per executable name; 1 turns
             ' the feature on for that process and 0 turns it off. Writing under HKEY_LOCAL_MACHINE
             ' needs rights to that key, and a refused write throws from this handler.
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_securityband", "ultra browse.exe", 1)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_securityband", "ultra browse.exe", 1)
             My.Computer.Registry.SetValue(DEC.AppRegKey, "UseSBand", 1)
             If DEC.SOBA = True Then SPK.Speak("internet explorer security band, enabled")
 
@@ -199,7 +199,7 @@ Partial Public Class Main
             If mnuIEsecr.CanSelect = True Then mnuIEsecr.Checked = False
 
             If mnuBpopups.Checked = True Then mnuBpopups.Checked = False
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_securityband", "ultra browse.exe", 0)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_securityband", "ultra browse.exe", 0)
             My.Computer.Registry.SetValue(DEC.AppRegKey, "UseSBand", 0)
 
             If DEC.SOBA = True Then SPK.Speak("internet explorer security band, disabled")
@@ -214,13 +214,13 @@ Partial Public Class Main
             ' False, so the band handler's unchecking path never loops back here.
             If mnuUSB.Checked = False Then mnuUSB.Checked = True
             My.Computer.Registry.SetValue(DEC.AppRegKey, "IE Security", 1)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_localmachine_lockdown", "ultra browse.exe", 1)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_localmachine_lockdown", "ultra browse.exe", 1)
             If DEC.SOBA = True Then SPK.Speak("internet explorer security, enabled")
 
         End If
         If mnuIEsecr.Checked = False Then
             My.Computer.Registry.SetValue(DEC.AppRegKey, "IE Security", 0)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_localmachine_lockdown", "ultra browse.exe", 0)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_localmachine_lockdown", "ultra browse.exe", 0)
         End If
     End Sub
 
@@ -228,12 +228,12 @@ Partial Public Class Main
         If mnuRDL.Checked = True Then
             If mnuUSB.Checked = False Then mnuUSB.Checked = True
             My.Computer.Registry.SetValue(DEC.AppRegKey, "RestrictDownloads", 1)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_download", "ultra browse.exe", 1)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_download", "ultra browse.exe", 1)
             If DEC.SOBA = True Then SPK.Speak("restricting downloads")
         End If
         If mnuRDL.Checked = False Then
             My.Computer.Registry.SetValue(DEC.AppRegKey, "RestrictDownloads", 0)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_download", "ultra browse.exe", 0)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_download", "ultra browse.exe", 0)
 
         End If
 
@@ -243,29 +243,29 @@ Partial Public Class Main
         If mnuRAX.Checked = True Then
             If mnuUSB.Checked = False Then mnuUSB.Checked = True
             My.Computer.Registry.SetValue(DEC.AppRegKey, "RestrictAX", 1)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_activexinstall", "ultra browse.exe", 1)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_activexinstall", "ultra browse.exe", 1)
 
             If DEC.SOBA = True Then SPK.Speak("restricting active x control downloads")
         End If
         If mnuRAX.Checked = False Then
             My.Computer.Registry.SetValue(DEC.AppRegKey, "RestrictAX", 0)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_activexinstall", "ultra browse.exe", 0)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_restrict_activexinstall", "ultra browse.exe", 0)
         End If
 
     End Sub
 
-    Private Sub mnuBlockPopups_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBpopups.Click
+    Private Sub mnuBlockPopups_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuBpopups.CheckedChanged
         If mnuBpopups.Checked = True Then
 
             If mnuUSB.Checked = False Then mnuUSB.Checked = True
             My.Computer.Registry.SetValue(DEC.AppRegKey, "BlockPopups", 1)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_weboc_popupmanagement", "ultra browse.exe", 1)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_weboc_popupmanagement", "ultra browse.exe", 1)
 
             If DEC.SOBA = True Then SPK.Speak("blocking popups")
         End If
         If mnuBpopups.Checked = False Then
             My.Computer.Registry.SetValue(DEC.AppRegKey, "BlockPopups", 0)
-            My.Computer.Registry.SetValue("hkey_local_machine\software\microsoft\internet explorer\main\featurecontrol\feature_weboc_popupmanagement", "ultra browse.exe", 0)
+            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\software\microsoft\internet explorer\main\featurecontrol\feature_weboc_popupmanagement", "ultra browse.exe", 0)
         End If
     End Sub
 
@@ -280,9 +280,7 @@ Partial Public Class Main
             If mTTS = 0 And mTTSMessage <> 0 Then
                 UseTTS.Show()
             Else
-                If DEC.SOBA = True Then SPK.Speak("now listening for your commands")
-                LST.StartListening()
-                If mTTS = 0 Then My.Computer.Registry.SetValue(DEC.AppRegKey, "UseTTS", 1)
+                ListenForCommands(mTTS)
 
             End If
         End If
@@ -295,6 +293,15 @@ Partial Public Class Main
             My.Computer.Registry.SetValue(DEC.AppRegKey, "UseTTS", 0)
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Starts listening for voice commands; UseTTS goes on through here as well.
+    ''' </summary>
+    Friend Sub ListenForCommands(ByVal mTTS As Integer)
+        If DEC.SOBA = True Then SPK.Speak("now listening for your commands")
+        LST.StartListening()
+        If mTTS = 0 Then My.Computer.Registry.SetValue(DEC.AppRegKey, "UseTTS", 1)
     End Sub
 
     Private Sub mnuReadText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuR2Me.Click
@@ -312,7 +319,7 @@ Partial Public Class Main
 
 
     End Sub
-    Private Sub mnuNewTabPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNtb.Click
+    Private Sub mnuNewTabPage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNtb.Click, mnuNewTab.Click
         ASF.NewTabPage("")
     End Sub
 
@@ -345,14 +352,28 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub mnuDelCache_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuDelCache_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDelCache.Click
         ASF.DeleteCache()
     End Sub
-    Private Sub btnHidePanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnHidePanel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHidePanel.Click
 
         If SplitContainer1.Panel1Collapsed = False Then
             SplitContainer1.Panel1Collapsed = True
             If mnuFvr.Text = "Hide Favorites" Then mnuFvr.Text = "Show Favorites"
+        End If
+    End Sub
+
+    ' View Favorites and the Favorites button show the side panel on the favorites tree, or hide it
+    ' when the tree already shows.
+    Private Sub mnuFavorites_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFvr.Click, tsFa.Click
+        If SplitContainer1.Panel1Collapsed = False And Tv.Visible = True Then
+            SplitContainer1.Panel1Collapsed = True
+            mnuFvr.Text = "Show Favorites"
+        Else
+            SplitContainer1.Panel1Collapsed = False
+            Tv.Visible = True
+            btnShowOptions.Text = "Show Options"
+            mnuFvr.Text = "Hide Favorites"
         End If
     End Sub
 
@@ -370,7 +391,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub btnHidePanel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHidePanel.Click
+    Private Sub btnHidePanel_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         SplitContainer1.Panel1Collapsed = True
     End Sub
     Private Sub LoadFavorites()
@@ -503,12 +524,12 @@ Partial Public Class Main
 
         Return Nothing
     End Function
-    Private Sub tv_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub tv_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles Tv.AfterSelect
         CurNode = e.Node
 
     End Sub
 
-    Private Sub tv_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tv_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tv.DoubleClick
         Dim mSite As AxSHDocVw.AxWebBrowser
         mSite = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
         If InStr(CurNode.Tag, "http://", CompareMethod.Text) Then
@@ -527,11 +548,10 @@ Partial Public Class Main
 
 
     Private Sub SetWatch()
-        Dim MUSER As String
-        MUSER = Environment.UserName.ToString
         DEC.Watcher.Filter = "*.url"
-        ' Only *.url files in this folder and its subfolders raise events.
-        DEC.Watcher.Path = "c:\documents and settings\" & Trim(MUSER) & "\favorites"
+        ' Only *.url files in the Favorites folder that LoadFavorites reads, and its subfolders,
+        ' raise events.
+        DEC.Watcher.Path = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
         DEC.Watcher.IncludeSubdirectories = True
         AddHandler DEC.Watcher.Changed, AddressOf watcher_change
         AddHandler DEC.Watcher.Created, AddressOf watcher_change
@@ -561,5 +581,104 @@ Partial Public Class Main
             LoadFavorites()
         End If
 
+    End Sub
+
+    Private Sub mnuGestures_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuGestures.CheckedChanged
+        EnableGestures(mnuGestures.Checked)
+    End Sub
+
+    Private Sub tsFF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsFF.Click
+        InetCache(Environment.SpecialFolder.Favorites)
+    End Sub
+
+    Private Sub tsHF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsHF.Click
+        InetCache(Environment.SpecialFolder.History)
+    End Sub
+
+    ' The clean-ups chosen in Main Options ("... On Browser Exit").
+    Private Sub Main_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If My.Computer.Registry.GetValue(DEC.AppRegKey, "Delete Cookies", Nothing) = 1 Then ASF.delCookies()
+        If My.Computer.Registry.GetValue(DEC.AppRegKey, "Delete Cache", Nothing) = 1 Then ASF.DeleteCache()
+        If My.Computer.Registry.GetValue(DEC.AppRegKey, "Delete History", Nothing) = 1 Then ASF.DeleteCache(Environment.SpecialFolder.History)
+    End Sub
+
+    Private Sub tsB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsB.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).GoBack()
+    End Sub
+
+    Private Sub tsF_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsF.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).GoForward()
+    End Sub
+
+    Private Sub tsS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsS.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).Stop()
+    End Sub
+
+    Private Sub tsR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsR.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).Refresh()
+    End Sub
+
+    Private Sub tsH_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsH.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).Navigate(ASF.GetStartPage())
+    End Sub
+
+    ' Go opens the address typed in the address box in the current tab.
+    Private Sub tsG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsG.Click
+        ASF.GetCurrentBrowser(ctlTab.SelectedTab).Navigate(cboAddy.Text)
+    End Sub
+
+    Private Sub tsSa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSa.Click
+        SaveAs()
+    End Sub
+
+    Private Sub tsSrc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSrc.Click
+        Search()
+    End Sub
+
+    Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCpy.Click
+        ASF.ControlCopy()
+    End Sub
+
+    Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCt.Click
+        ASF.ControlCut()
+    End Sub
+
+    Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPst.Click
+        ASF.ControlPaste()
+    End Sub
+
+    Private Sub mnuSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSall.Click
+        ASF.SelectAll()
+    End Sub
+
+    Private Sub mnuViewSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuVwSource.Click
+        Try
+            ViewSource()
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub mnuFind_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuFnd.Click
+        Try
+            Find()
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
+    End Sub
+
+    Private Sub mnuInternetOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIOpts.Click
+        InternetOptions()
+    End Sub
+
+    ' A browser shows script errors only while Show Script Errors is checked.
+    Private Sub mnuScriptErrors_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSErrors.CheckedChanged
+        For Each browser As AxSHDocVw.AxWebBrowser In ASF.BArray
+            browser.Silent = Not mnuSErrors.Checked
+        Next
+    End Sub
+
+    Private Sub mnuAbout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAbt.Click
+        MsgBox(My.Application.Info.Title & " " & My.Application.Info.Version.ToString, MsgBoxStyle.Information, "About")
     End Sub
 End Class

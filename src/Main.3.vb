@@ -204,20 +204,7 @@ Partial Public Class Main
                 ' whatever was chosen there before.
                 MainOptions.Radio1.Checked = True
             Case "check_email"
-                ' GetValue returns Nothing when the key or value is missing. In VB, Nothing <> ""
-                ' is False, so a missing value and an empty value both lead to the prompt.
-                Dim emailprgm As String = My.Computer.Registry.GetValue(DEC.AppRegKey, "Mail Client", Nothing)
-                If emailprgm <> "" Then
-                    Process.Start(emailprgm)
-                Else
-                    Dim Response As String = MsgBox("You do not currently have a mail client set for this application." & vbCrLf & "Would you like to set one now?", MsgBoxStyle.YesNo)
-                    ' Only a Yes answer opens the picker. No answer leaves the setting unset.
-                    If Response = vbYes Then
-                        MailPicker.Show()
-                    Else
-                        Exit Sub
-                    End If
-                End If
+                CheckEmail()
             Case "internet_options"
                 InternetOptions()
             Case "privacy_settings"
@@ -250,6 +237,26 @@ Partial Public Class Main
                 End If
 
         End Select
+    End Sub
+    ''' <summary>
+    ''' Starts the mail client saved as "Mail Client", else offers to choose one (the side panel's
+    ''' Check Email and the e-mail button).
+    ''' </summary>
+    Private Sub CheckEmail() Handles tsE.Click
+        ' GetValue returns Nothing when the key or value is missing. In VB, Nothing <> ""
+        ' is False, so a missing value and an empty value both lead to the prompt.
+        Dim emailprgm As String = My.Computer.Registry.GetValue(DEC.AppRegKey, "Mail Client", Nothing)
+        If emailprgm <> "" Then
+            Process.Start(emailprgm)
+        Else
+            Dim Response As String = MsgBox("You do not currently have a mail client set for this application." & vbCrLf & "Would you like to set one now?", MsgBoxStyle.YesNo)
+            ' Only a Yes answer opens the picker. No answer leaves the setting unset.
+            If Response = vbYes Then
+                MailPicker.Show()
+            Else
+                Exit Sub
+            End If
+        End If
     End Sub
 #End Region
 #Region "Webbrowser Event Handlers"

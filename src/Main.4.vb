@@ -1,6 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports InternetExploder.Misc.ASF
-Imports InternetExploder.Misc.PNT
 
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
@@ -48,11 +46,17 @@ Partial Public Class Main
         TCHT_ONITEM = 6
     End Enum
 
-    Private Const TCM_HITTEST As Integer = &H130D
 
     Partial Private Structure TCHITTESTINFO
         Public pt As Point
         Public flags As TCHITTESTFLAGS
+    End Structure
+
+    Partial Private Structure TCHITTESTINFO
+        ' The point is in the tab control's client coordinates.
+        Public Sub New(ByVal x As Integer, ByVal y As Integer)
+            pt = New Point(x, y)
+        End Sub
     End Structure
 
 #End Region
@@ -63,7 +67,7 @@ Partial Public Class Main
 
             ' Any failure, such as no browser on the selected tab, is shown in a message box
             ' instead of being thrown.
-            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = GetCurrentBrowser(ctlTab.SelectedTab)
+            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
             axToolStripPageSetup.ExecWB(SHDocVw.OLECMDID.OLECMDID_PAGESETUP, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
 
         Catch ex As Exception
@@ -76,7 +80,7 @@ Partial Public Class Main
     Private Sub PageProperties()
         Try
 
-            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = GetCurrentBrowser(ctlTab.SelectedTab)
+            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
             axToolStripPageSetup.ExecWB(SHDocVw.OLECMDID.OLECMDID_PROPERTIES, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
 
         Catch ex As Exception
@@ -86,14 +90,14 @@ Partial Public Class Main
     End Sub
 
     Private Sub PanelTop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelTop.Paint
-        PaintPanels(PanelTop, e)
+        PNT.PaintPanels(PanelTop, e)
     End Sub
     Private Sub PanelBottom_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles PanelBottom.Paint
-        PaintPanels(PanelBottom, e)
+        PNT.PaintPanels(PanelBottom, e)
     End Sub
 
     Private Sub SplitContainer1_Panel2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles SplitContainer1.Paint
-        PaintSplitPanel(e)
+        PNT.PaintSplitPanel(e)
     End Sub
 
     Private Sub ctlTab_Selected(ByVal sender As Object, ByVal e As System.Windows.Forms.TabControlEventArgs) Handles ctlTab.Selected
@@ -132,11 +136,11 @@ Partial Public Class Main
     End Sub
 
     Private Sub ctxNewTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctxNewTab.Click
-        NewTabPage("")
+        ASF.NewTabPage("")
     End Sub
 
     Private Sub ctxCloseTab_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ctxCloseTab.Click
-        RemoveTab(TagID)
+        ASF.RemoveTab(TagID)
     End Sub
 
 End Class

@@ -300,6 +300,7 @@ Partial Class Main
         '
         'mnuSErrors
         '
+        Me.mnuSErrors.CheckOnClick = True
         Me.mnuSErrors.Name = "mnuSErrors"
         Me.mnuSErrors.Size = New System.Drawing.Size(191, 22)
         Me.mnuSErrors.Text = "Show Scr&ipt Errors"
@@ -442,6 +443,7 @@ Partial Class Main
         '
         'mnuVcommands
         '
+        Me.mnuVcommands.CheckOnClick = True
         Me.mnuVcommands.Name = "mnuVcommands"
         Me.mnuVcommands.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Alt) _
             Or System.Windows.Forms.Keys.V), System.Windows.Forms.Keys)
@@ -458,6 +460,7 @@ Partial Class Main
         '
         'mnuSBA
         '
+        Me.mnuSBA.CheckOnClick = True
         Me.mnuSBA.Enabled = False
         Me.mnuSBA.Name = "mnuSBA"
         Me.mnuSBA.Size = New System.Drawing.Size(217, 22)
@@ -538,18 +541,21 @@ Partial Class Main
         '
         'mnuRDL
         '
+        Me.mnuRDL.CheckOnClick = True
         Me.mnuRDL.Name = "mnuRDL"
         Me.mnuRDL.Size = New System.Drawing.Size(212, 22)
         Me.mnuRDL.Text = "Restrict Downloads"
         '
         'mnuRAX
         '
+        Me.mnuRAX.CheckOnClick = True
         Me.mnuRAX.Name = "mnuRAX"
         Me.mnuRAX.Size = New System.Drawing.Size(212, 22)
         Me.mnuRAX.Text = "Restrict ActiveX Intallation"
         '
         'mnuBpopups
         '
+        Me.mnuBpopups.CheckOnClick = True
         Me.mnuBpopups.Name = "mnuBpopups"
         Me.mnuBpopups.Size = New System.Drawing.Size(212, 22)
         Me.mnuBpopups.Text = "Block Popups"

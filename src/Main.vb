@@ -74,6 +74,29 @@ Partial Public Class Main
         MyBase.Dispose(disposing)
     End Sub
 
+    ''' <summary>
+    ''' Loads the settings, builds the globe, the search-engine combo, the side panel and the
+    ''' favorites, and opens the first tab on the start page.
+    ''' </summary>
+    Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' CGID_IWebBrowser, the group of the browser's Find, View Source and Options commands.
+        cmdGUID = New Guid("ED016940-BD5B-11CF-BA4E-00C04FD70816")
+        STP.RunFirst()
+        DEC.regMGestures = My.Computer.Registry.GetValue(DEC.AppRegKey, "Mouse Gestures", Nothing)
+        ' The progress bar sits in the status bar's first panel.
+        pBar = New ProgressBar
+        pBar.SetBounds(2, 3, SPanel0.Width - 4, StatusBar1.Height - 6)
+        StatusBar1.Controls.Add(pBar)
+        LoadAniArray()
+        MakeGif()
+        MakeIconCombo()
+        XBarSetup()
+        LoadFavorites()
+        ' Where the system has no Favorites folder, the start goes on without the watcher.
+        If IO.Directory.Exists(Environment.GetFolderPath(Environment.SpecialFolder.Favorites)) Then SetWatch()
+        ASF.NewTabPage(ASF.GetStartPage())
+    End Sub
+
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 

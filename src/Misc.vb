@@ -36,6 +36,7 @@ Module Misc
         DEC.globeImages(14) = My.Resources.ani_mogul_15
         DEC.globeImages(15) = My.Resources.ani_mogul_16
         DEC.globeImages(16) = My.Resources.ani_mogul_17
+        DEC.globeImages(17) = My.Resources.ani_mogul_18
         DEC.globeImages(18) = My.Resources.ani_mogul_19
         DEC.globeImages(19) = My.Resources.ani_mogul_20
         DEC.globeImages(20) = My.Resources.ani_mogul_21
@@ -149,17 +150,17 @@ Module Misc
         Dim currentRow As String()
         Using blacklistReader As New FileIO.TextFieldParser(Application.StartupPath & "\blacklist.dat")
             blacklistReader.TextFieldType = FieldType.Delimited
-            ' Fields are split on comma followed by space, and each field then loses its last
-            ' character, so "abc;" is stored as "abc".
-            blacklistReader.SetDelimiters(", ")
+            ' AddURL2BlackList ends each address with a comma, so fields are split on commas and
+            ' the empty field after the last comma is skipped.
+            blacklistReader.SetDelimiters(",")
             While Not blacklistReader.EndOfData
                 Try
                     currentRow = blacklistReader.ReadFields()
                     For Each currentField In currentRow
                         OldText = currentField
-                        NumChr = Len(OldText) - 1
+                        NumChr = Len(OldText)
                         Newtext = Microsoft.VisualBasic.Left(OldText, NumChr)
-                        BlackList.bList.Items.Add(Newtext)
+                        If Newtext <> "" Then BlackList.bList.Items.Add(Newtext)
                     Next
                 Catch ex As FileIO.MalformedLineException
                     ' The bad line is reported and reading continues with the next line.
@@ -169,6 +170,18 @@ Module Misc
         End Using
 
     End Sub
+    ''' <summary>
+    ''' True when url is on the list that AddURL2BlackList writes, each address followed by a comma.
+    ''' </summary>
+    Function CheckBlackList(ByVal url As String) As Boolean
+        Try
+            Return ("," & My.Computer.FileSystem.ReadAllText(Application.StartupPath & "\blacklist.dat")).Contains("," & url & ",")
+        Catch ex As IO.FileNotFoundException
+            ' No list yet: nothing is blocked.
+            Return False
+        End Try
+    End Function
+
     Sub InetOptions()
         Try
             ' Failure to start rundll32 is shown in a message box.
@@ -178,14 +191,14 @@ Module Misc
         End Try
 
     End Sub
-    Sub InetCache()
+    Sub InetCache(Optional ByVal Folder As Environment.SpecialFolder = Environment.SpecialFolder.InternetCache)
         '
-        'Open Internet Cache Folder
+        'Open Internet Cache Folder, or the system folder given
         '
         Dim PAth As String
         ' The path comes from the system, so it follows the current user's cache location.
         PAth = System.Environment.GetFolderPath _
-          (System.Environment.SpecialFolder.InternetCache)
+          (Folder)
         System.Diagnostics.Process.Start(PAth)
 
     End Sub
@@ -281,20 +294,20 @@ Module Misc
             ' Visual Basic cases never fall through, so empty cases such as Up, LeftAndUp or
             ' RightAndDown do nothing.
             Select Case gesture
-                Case GestureType.Up
-                Case GestureType.Down
-                Case GestureType.Left
+                Case Gestures.GestureType.Up
+                Case Gestures.GestureType.Down
+                Case Gestures.GestureType.Left
                     If DEC.SOBA = True Then SPK.Speak("navigating forward")
                     xBrowser.GoForward()
-                Case GestureType.Right
+                Case Gestures.GestureType.Right
                     If DEC.SOBA = True Then SPK.Speak("navigating backward")
                     xBrowser.GoBack()
-                Case GestureType.UpAndRight
-                Case GestureType.RightAndUp
-                Case GestureType.LeftAndUp
-                Case GestureType.UpAndLeft
+                Case Gestures.GestureType.UpAndRight
+                Case Gestures.GestureType.RightAndUp
+                Case Gestures.GestureType.LeftAndUp
+                Case Gestures.GestureType.UpAndLeft
                     System.Diagnostics.Process.Start(Application.StartupPath & "\ultra browse.exe")
-                Case GestureType.DownAndRight
+                Case Gestures.GestureType.DownAndRight
                     Dim SayExit As Boolean
                     If DEC.SOBA = True And DEC.VoiceEnabled = True Then
                         SayExit = 1
@@ -317,10 +330,10 @@ Module Misc
                             MsgBox("Be more careful with your mouse gestures next time..", MsgBoxStyle.Information)
                         End If
                     End If
-                Case GestureType.RightAndDown
-                Case GestureType.LeftAndDown
+                Case Gestures.GestureType.RightAndDown
+                Case Gestures.GestureType.LeftAndDown
                 ' This gesture ends the application without asking.
-                Case GestureType.DownAndLeft
+                Case Gestures.GestureType.DownAndLeft
                     End
                 Case Else
             End Select

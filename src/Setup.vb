@@ -3,7 +3,7 @@ Public Class Setup
     ''' Each subkey under MenuExt adds an IE page context-menu entry. Its default value is the
     ''' script path and Contexts is a bitmask: 16 means text selection and 2 means images.
     ''' </summary>
-    Private IEcontext As String = "HKEY_Current_User\Software\Microsoft\Internet Explorer\MenuExt\"
+    Private IEcontext As String = "HKEY_CURRENT_USER\Software\Microsoft\Internet Explorer\MenuExt\"
     Public IsXPSP2 As Boolean = False
 
     Public Sub RunFirst()

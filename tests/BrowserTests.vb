@@ -1,0 +1,118 @@
+Imports InternetExploder
+
+Public Class BrowserTests
+
+    Private Shared Sub Go(ByVal address As String)
+        Main.cboAddy.Text = address
+        Main.tsG.PerformClick()
+    End Sub
+
+    Private Shared Function PageText() As String
+        Main.mnuSall.PerformClick()
+        Return Browser.Document.selection.createRange().text
+    End Function
+
+    <Fact>
+    Public Sub GoShowsThePageAndBackAndForwardMoveBetweenPages()
+        Run(Sub()
+                Main.mnuNewTab.PerformClick()
+                Go(PageA)
+                Assert.Equal(Url(PageA), Browser.LocationURL)
+                Assert.Equal(Url(PageA), Main.cboAddy.Text)
+                Assert.Equal("Page A  -  Internet Exploder", Main.Text)
+                Assert.Equal("Alpha text", PageText())
+                Go(PageB)
+                Main.tsB.PerformClick()
+                Assert.Equal(Url(PageA), Browser.LocationURL)
+                Main.tsF.PerformClick()
+                Assert.Equal(Url(PageB), Browser.LocationURL)
+                Assert.Equal("Bravo text", PageText())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RefreshReloadsAndHomeOpensTheStartPage()
+        Dim page As String = IO.Path.Combine(Pages, "changing.html")
+        IO.File.WriteAllText(page, "before")
+        Run(Sub()
+                Main.mnuNewTab.PerformClick()
+                Go(page)
+                IO.File.WriteAllText(page, "after")
+                Main.tsR.PerformClick()
+                Assert.Equal("after", PageText())
+                Main.tsH.PerformClick()
+                Assert.Equal(Url(PageA), Browser.LocationURL)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SelectAllAndCopyPutThePageTextOnTheClipboard()
+        Run(Sub()
+                Main.mnuNewTab.PerformClick()
+                Go(PageA)
+                Main.mnuSall.PerformClick()
+                Main.mnuCpy.PerformClick()
+                Assert.Equal("Alpha text", Clipboard.GetText().TrimEnd())
+                Main.mnuCt.PerformClick()
+                Main.mnuPst.PerformClick()
+                Assert.Equal("Alpha text", PageText())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PageCommandsReachTheBrowserWithTheCurrentPage()
+        Dim written As String = Output(Sub()
+                                           Main.mnuNewTab.PerformClick()
+                                           Go(PageB)
+                                           Main.mnuPrint.PerformClick()
+                                           Main.mnuPrintPreview.PerformClick()
+                                           Main.mnuPprops.PerformClick()
+                                           Main.tsSa.PerformClick()
+                                           Main.mnuFnd.PerformClick()
+                                           Main.mnuVwSource.PerformClick()
+                                           Main.mnuIOpts.PerformClick()
+                                       End Sub)
+        For Each line As String In {"ExecWB OLECMDID_PRINT ", "ExecWB OLECMDID_PRINTPREVIEW ", "ExecWB OLECMDID_PROPERTIES ",
+                                    "ExecWB OLECMDID_SAVEAS ", "Exec 1 Find ", "Exec 2 View Source ", "Exec 3 Internet Options "}
+            Assert.Contains(line & Url(PageB), written)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NewTabOpensABlankPageAndCloseTabNeverClosesTheLast()
+        Run(Sub()
+                Dim tabs As Integer = Main.ctlTab.TabPages.Count
+                Main.mnuNewTab.PerformClick()
+                Assert.Equal(tabs + 1, Main.ctlTab.TabPages.Count)
+                Assert.Equal("about:blank", Browser.LocationURL)
+                Assert.True(Main.ctxCloseTab.Enabled)
+                While Main.ctlTab.TabPages.Count > 1
+                    Misc.TagID = Main.ctlTab.TabPages(0).Tag
+                    Main.ctxCloseTab.PerformClick()
+                End While
+                Assert.False(Main.ctxCloseTab.Enabled)
+                Main.ctxCloseTab.PerformClick()
+                Assert.Equal(1, Main.ctlTab.TabPages.Count)
+                Assert.NotNull(Browser)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScriptErrorsShowOnlyWhileChecked()
+        Run(Sub()
+                Main.mnuSErrors.PerformClick()
+                Assert.True(Main.mnuSErrors.Checked)
+                Assert.False(Browser.Silent)
+                Main.mnuSErrors.PerformClick()
+                Main.mnuNewTab.PerformClick()
+                Assert.All(Misc.ASF.BArray.Cast(Of AxSHDocVw.AxWebBrowser)(), Sub(b) Assert.True(b.Silent))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenShowsTheChosenFileInTheCurrentTab()
+        Run(Sub() Main.mnuNewTab.PerformClick())
+        Choosing(PageB, Sub() Main.tsOp.PerformClick())
+        Run(Sub() Assert.Equal(Url(PageB), Browser.LocationURL))
+    End Sub
+End Class
