@@ -199,7 +199,12 @@ Module Misc
         ' The path comes from the system, so it follows the current user's cache location.
         PAth = System.Environment.GetFolderPath _
           (Folder)
-        System.Diagnostics.Process.Start(PAth)
+        Try
+            ' A system without that folder gets an empty path, which is reported as InetOptions does.
+            System.Diagnostics.Process.Start(PAth)
+        Catch ex As Exception
+            MsgBox(ex.Message.ToString)
+        End Try
 
     End Sub
     Sub extractLinks(ByVal URL As String)

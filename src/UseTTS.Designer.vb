@@ -26,21 +26,21 @@ Partial Class UseTTS
         '
         Me.Label1.Location = New System.Drawing.Point(12, 12)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(380, 60)
+        Me.Label1.Size = New System.Drawing.Size(380, 50)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Voice commands listen for the commands you speak, such as ""new tab"", ""navigate back"" or ""refresh"", and carry them out in the browser."
         '
         'cbxDontShow
         '
         Me.cbxDontShow.AutoSize = True
-        Me.cbxDontShow.Location = New System.Drawing.Point(15, 78)
+        Me.cbxDontShow.Location = New System.Drawing.Point(15, 68)
         Me.cbxDontShow.Name = "cbxDontShow"
         Me.cbxDontShow.TabIndex = 1
         Me.cbxDontShow.Text = "Do not show this message again"
         '
         'btnOK
         '
-        Me.btnOK.Location = New System.Drawing.Point(236, 108)
+        Me.btnOK.Location = New System.Drawing.Point(236, 98)
         Me.btnOK.Name = "btnOK"
         Me.btnOK.Size = New System.Drawing.Size(75, 23)
         Me.btnOK.TabIndex = 2
@@ -48,7 +48,7 @@ Partial Class UseTTS
         '
         'btnCancel
         '
-        Me.btnCancel.Location = New System.Drawing.Point(317, 108)
+        Me.btnCancel.Location = New System.Drawing.Point(317, 98)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(75, 23)
         Me.btnCancel.TabIndex = 3

@@ -51,6 +51,7 @@ Namespace Global.AxSHDocVw
         Public Sub New()
             Dock = DockStyle.Fill
             Box.ReadOnly = True
+            Box.DetectUrls = False
             Box.BackColor = SystemColors.Window
             Box.Dock = DockStyle.Fill
             Controls.Add(Box)

@@ -29,10 +29,10 @@ Public Class FavoritesTests
     End Sub
 
     <Fact>
-    Public Sub FolderButtonsOpenTheirFolders()
-        For Each button In {Main.tsFF, Main.tsHF, Main.tsCC}
-            Dim failed = Assert.Throws(Of InvalidOperationException)(Sub() Run(Sub() button.PerformClick()))
-            Assert.Contains("file name has not been provided", failed.Message)
+    Public Sub FolderButtonsReportTheMissingFolder()
+        For Each button In {"tsFF", "tsHF", "tsCC"}
+            Dim shown As List(Of String) = Answering(DialogResult.OK, Sub() Main.ToolStrip1.Items(button).PerformClick())
+            Assert.Contains("file name has not been provided", shown.Single())
         Next
     End Sub
 

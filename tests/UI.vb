@@ -65,8 +65,10 @@ Public Module UI
             End Sub)
     End Sub
 
+    ' The program's default forms belong to the thread that uses them: this is the UI thread's.
     Public ReadOnly Property Main As InternetExploder.Main
         Get
+            If SynchronizationContext.Current IsNot Context Then Throw New InvalidOperationException("Main is used on the UI thread only")
             Return InternetExploder.My.MyProject.Forms.Main
         End Get
     End Property
