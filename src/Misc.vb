@@ -144,9 +144,6 @@ Module Misc
     End Sub
 
     Sub LoadBlackList()
-        Dim OldText As String
-        Dim Newtext As String
-        Dim NumChr As Integer
         Dim currentRow As String()
         Using blacklistReader As New FileIO.TextFieldParser(Application.StartupPath & "\blacklist.dat")
             blacklistReader.TextFieldType = FieldType.Delimited
@@ -157,10 +154,7 @@ Module Misc
                 Try
                     currentRow = blacklistReader.ReadFields()
                     For Each currentField In currentRow
-                        OldText = currentField
-                        NumChr = Len(OldText)
-                        Newtext = Microsoft.VisualBasic.Left(OldText, NumChr)
-                        If Newtext <> "" Then BlackList.bList.Items.Add(Newtext)
+                        If currentField <> "" Then BlackList.bList.Items.Add(currentField)
                     Next
                 Catch ex As FileIO.MalformedLineException
                     ' The bad line is reported and reading continues with the next line.
