@@ -133,6 +133,7 @@ Public Class AppSubsAndFunctions
         tp.Tag = X
         wb.Tag = X
         wb.Silent = Not Main.mnuSErrors.Checked
+        wb.Offline = Misc.DEC.WorkingOffline
         AddHandler wb.ProgressChange, AddressOf Main.w_ProgressChange
         AddHandler wb.BeforeNavigate2, AddressOf Main.w_BeforeNavigate2
         AddHandler wb.NavigateComplete2, AddressOf Main.w_NavigateComplete2

@@ -127,9 +127,9 @@ Public Class Hearing
                     Case Is = "internet explorer security off"
                         If Main.mnuIEsecr.Checked Then Main.mnuIEsecr.Checked = False
                     Case Is = "restrict active controls off"
-                        If Not Main.mnuRAX.Checked Then Main.mnuRAX.Checked = True
+                        If Main.mnuRAX.Checked Then Main.mnuRAX.Checked = False
                     Case Is = "restrict active controls on"
-                        If Not Main.mnuRAX.Checked Then Main.mnuRAX.Checked = False
+                        If Not Main.mnuRAX.Checked Then Main.mnuRAX.Checked = True
                     Case Is = "restrict downloads on"
                         If Not Main.mnuRDL.Checked Then Main.mnuRDL.Checked = True
                     Case Is = "restrict downloads off"

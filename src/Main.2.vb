@@ -149,6 +149,10 @@ Partial Public Class Main
             DEC.WorkingOffline = False
             If DEC.SOBA = True Then SPK.Speak("working online")
         End If
+        ' Each open browser works offline as the item says; NewTabPage hands it to new ones.
+        For Each browser As AxSHDocVw.AxWebBrowser In ASF.BArray
+            browser.Offline = DEC.WorkingOffline
+        Next
 
     End Sub
 

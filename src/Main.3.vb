@@ -207,6 +207,8 @@ Partial Public Class Main
                 CheckEmail()
             Case "internet_options"
                 InternetOptions()
+            Case "show_cache"
+                mnuShowCache_Click(Sender, args)
             Case "privacy_settings"
                 PrivacySettings()
             Case "desktop_shortcut"
@@ -326,11 +328,11 @@ Partial Public Class Main
         doc = browser.Document
 
         'UPDATE TABPAGE
-        ctlTab.SelectedTab.ToolTipText = doc.location.hostname.ToString()
+        ' The tooltip holds the page's address, which ctlTab_Selected puts back in the address box;
+        ' the tab caption shows the host name.
+        ctlTab.SelectedTab.ToolTipText = browser.LocationURL.ToString()
         cboAddy.Text = browser.LocationURL.ToString()
-        ' The tab caption copies the host name stored in the tooltip just above, so this line must
-        ' stay after that one.
-        ctlTab.SelectedTab.Text = ctlTab.SelectedTab.ToolTipText
+        ctlTab.SelectedTab.Text = doc.location.hostname.ToString()
 
 
         'update mainform title

@@ -52,13 +52,6 @@ Partial Public Class Main
         Public flags As TCHITTESTFLAGS
     End Structure
 
-    Partial Private Structure TCHITTESTINFO
-        ' The point is in the tab control's client coordinates.
-        Public Sub New(ByVal x As Integer, ByVal y As Integer)
-            pt = New Point(x, y)
-        End Sub
-    End Structure
-
 #End Region
 
     'WebBrowser Print
@@ -111,21 +104,15 @@ Partial Public Class Main
         ' This reads the form's current button state rather than e.Button.
         If MouseButtons = Windows.Forms.MouseButtons.Right Then
 
-            Dim index As Integer
-            Dim hTest As TCHITTESTINFO
             Dim TabItemCount As Integer = ctlTab.TabPages.Count
             ' With one tab or fewer, Close is disabled so the last tab cannot be closed from the
             ' menu.
             If TabItemCount <= 1 Then ctxCloseTab.Enabled = False
 
-            hTest = New TCHITTESTINFO(e.X, e.Y)
-            ' TCM_HITTEST returns the zero-based index of the tab under the point, or -1 when the
-            ' point is on no tab. e.X and e.Y are already relative to ctlTab, which is what the
-            ' message expects.
-            index = SendMessage(ctlTab.Handle, TCM_HITTEST, IntPtr.Zero, hTest)
-            'index is the current tab index being clicked on
-            If index > -1 Then
-                Dim TabItem As TabPage = ctlTab.TabPages(index)
+            ' The tab under the point, from the tab rectangles, or Nothing when the point is on no
+            ' tab. e.X and e.Y are already relative to ctlTab.
+            Dim TabItem As TabPage = ctlTab.GetTabPageFromXY(e.X, e.Y)
+            If TabItem IsNot Nothing Then
                 TabItem.ContextMenuStrip = ctxTabControl
                 ' The clicked tab's Tag is kept so Close removes the tab that was right-clicked,
                 ' which need not be the selected one.

@@ -851,6 +851,8 @@ Partial Class Main
         Me.txtSrc.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
         Me.txtSrc.Name = "txtSrc"
         Me.txtSrc.Size = New System.Drawing.Size(150, 25)
+        ' Mono lays the box out at its preferred width, which an empty box has none of.
+        Me.txtSrc.TextBox.MinimumSize = Me.txtSrc.Size
         '
         'ToolStripLabel5
         '

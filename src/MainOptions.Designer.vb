@@ -125,7 +125,6 @@ Partial Class MainOptions
         '
         Me.Radio1.AutoSize = True
         Me.Radio1.BackColor = System.Drawing.Color.Transparent
-        Me.Radio1.Checked = True
         Me.Radio1.Cursor = System.Windows.Forms.Cursors.Hand
         Me.Radio1.Location = New System.Drawing.Point(64, 171)
         Me.Radio1.Name = "Radio1"
@@ -211,6 +210,9 @@ Partial Class MainOptions
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Main Options"
         Me.TopMost = True
+        ' Checked after the form's own settings: its CheckedChanged draws on the form, which
+        ' creates the window, and setting ShowInTaskbar after that recreates it and shows it.
+        Me.Radio1.Checked = True
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -6,7 +6,6 @@ Imports Microsoft.Win32
 Public Class MainOptions
     Dim PNT As New Paint
     Dim DEC As New Declares
-    Dim ASF As New AppSubsAndFunctions
     Dim formTimer As New Timer
     Dim RadioArray As New ArrayList
     Dim dii As New DirectoryInfo(Application.StartupPath + "\profiles")

@@ -34,9 +34,9 @@ Public Class Setup
                 If Not exists Then
                     My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\AdList.dat", String.Empty, False)
                 End If
-                Dim exists2 As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\BlackList.dat")
+                Dim exists2 As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\blacklist.dat")
                 If Not exists2 Then
-                    My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\BlackList.dat", String.Empty, False)
+                    My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\blacklist.dat", String.Empty, False)
                 End If
             End If
         Finally

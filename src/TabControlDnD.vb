@@ -15,10 +15,11 @@ Public Class TabControlDnD
     Private _TabPage As TabPage = Nothing
 
     Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+        ' Under Mono the base call is what selects the pressed tab, so it runs first.
+        MyBase.OnMouseDown(e)
         If e.Button = MouseButtons.Left AndAlso Not Me.SelectedTab Is Nothing AndAlso Not Me.GetTabRect(Me.SelectedIndex).IsEmpty Then
             _TabPage = Me.SelectedTab
         End If
-        MyBase.OnMouseDown(e)
     End Sub
     Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
         If e.Button = MouseButtons.Left AndAlso Not _TabPage Is Nothing Then
@@ -71,7 +72,7 @@ Public Class TabControlDnD
     ''' <summary>
     ''' Returns Nothing when the point is over no tab header.
     ''' </summary>
-    Private Function GetTabPageFromXY(ByVal x As Integer, ByVal y As Integer) As TabPage
+    Friend Function GetTabPageFromXY(ByVal x As Integer, ByVal y As Integer) As TabPage
         For i As Integer = 0 To Me.TabPages.Count - 1
             If Me.GetTabRect(i).Contains(x, y) Then
                 Return Me.TabPages(i)

@@ -1,8 +1,9 @@
 ' Stand-in for AxSHDocVw.AxWebBrowser, the Windows Forms host of Internet Explorer's browser control
 ' (an ActiveX control, not on this machine). It is not a browser engine: it fills its tab with a
 ' read-only text box showing the loaded page's text (see the mshtml stand-in), keeps its own
-' history and raises the control's events in IE's order. Only the members the program calls are
-' here; ExecWB (print, save as, page setup...) writes one line on standard output instead.
+' history and raises the control's events in IE's order. A link that opens a new window shows its
+' address, which can be clicked: NewWindow2 is raised for it. Only the members the program calls
+' are here; ExecWB (print, save as, page setup...) writes one line on standard output instead.
 
 Namespace Global.AxSHDocVw
 
@@ -45,13 +46,16 @@ Namespace Global.AxSHDocVw
         Private Stopped As Boolean
 
         Public Property Silent As Boolean
+        ' While offline, no http page is loaded; files still open.
+        Public Property Offline As Boolean
         Public ReadOnly Property LocationURL As String = ""
         Public ReadOnly Property LocationName As String = ""
 
         Public Sub New()
             Dock = DockStyle.Fill
             Box.ReadOnly = True
-            Box.DetectUrls = False
+            Box.DetectUrls = True
+            AddHandler Box.LinkClicked, AddressOf Box_LinkClicked
             Box.BackColor = SystemColors.Window
             Box.Dock = DockStyle.Fill
             Controls.Add(Box)
@@ -93,6 +97,15 @@ Namespace Global.AxSHDocVw
             Console.WriteLine("ExecWB " & cmdID.ToString() & " " & LocationURL)
         End Sub
 
+        ' A click on a pop-up link's address makes that link the active element and asks, through
+        ' NewWindow2, for a new window. This control opens none: unless cancelled, the page opens here.
+        Private Sub Box_LinkClicked(ByVal sender As Object, ByVal e As LinkClickedEventArgs)
+            If Not Doc.Activate(e.LinkText) Then Exit Sub
+            Dim args As New DWebBrowserEvents2_NewWindow2Event
+            RaiseEvent NewWindow2(Me, args)
+            If Not args.cancel Then Navigate(e.LinkText)
+        End Sub
+
         ' BeforeNavigate2 is raised while LocationURL is still the page being left.
         Private Function Go(ByVal URL As String) As Boolean
             Stopped = False
@@ -104,7 +117,7 @@ Namespace Global.AxSHDocVw
 
         Private Sub Open(ByVal URL As String)
             Doc = New mshtml.HTMLDocumentClass(Box)
-            Doc.Load(URL)
+            Doc.Load(URL, Offline)
             _LocationURL = Doc.Url.AbsoluteUri
             _LocationName = If(Doc.title <> "", Doc.title, LocationURL)
             RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = 100, .progressMax = 100})

@@ -2,13 +2,15 @@
 ' machine). There is no HTML engine here: a document holds a page's HTML, loads it from disk or by
 ' http from this machine only, and shows its text in the browser stand-in's read-only text box.
 ' Only the members the program calls are here. As IE's document does, it answers the program's
-' own Main.IOleCommandTarget: Exec writes one line on standard output naming the command.
+' own Main.IOleCommandTarget: Exec writes one line on standard output naming the command. A link
+' that opens a new window (a target attribute) shows its address after its text.
 Imports System.Text.RegularExpressions
 
 Namespace Global.mshtml
 
     Public Interface IHTMLElement
         Property innerHTML As String
+        ReadOnly Property outerHTML As String
     End Interface
 
     Public Interface HTMLBody
@@ -110,11 +112,20 @@ Namespace Global.mshtml
         Implements HTMLBody
         Private ReadOnly Owner As HTMLDocumentClass
         Private Html As String
+        Private ReadOnly Outer As String
 
-        Public Sub New(ByVal owner As HTMLDocumentClass, ByVal html As String)
+        Public Sub New(ByVal owner As HTMLDocumentClass, ByVal html As String, Optional ByVal outer As String = "")
             Me.Owner = owner
             Me.Html = html
+            Me.Outer = outer
         End Sub
+
+        ' The element's own markup as the page has it (kept for a clicked link).
+        Public ReadOnly Property outerHTML As String Implements IHTMLElement.outerHTML
+            Get
+                Return Outer
+            End Get
+        End Property
 
         ' Setting the body's HTML replaces the page text that is shown.
         Public Property innerHTML As String Implements IHTMLElement.innerHTML
@@ -136,12 +147,14 @@ Namespace Global.mshtml
         Implements HTMLDocument, Global.InternetExploder.Main.IOleCommandTarget
         ' The command group of the browser's own commands (Find, View Source, Internet Options).
         Private Shared ReadOnly CGID_IWebBrowser As New Guid("ED016940-BD5B-11CF-BA4E-00C04FD70816")
+        Private Shared ReadOnly PopupLink As New Regex("<a\s[^>]*\btarget\s*=[^>]*>(.*?)</a>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         Friend ReadOnly Box As RichTextBox
         Private Address As String = "about:blank"
         Private Html As String = ""
         Private Written As New Text.StringBuilder
         Private Body_ As HTMLElementClass
         Private State As String = "complete"
+        Private Active As HTMLElementClass
 
         Public Sub New()
         End Sub
@@ -159,15 +172,15 @@ Namespace Global.mshtml
         Friend Shared Function Resolve(ByVal url As String) As String
             If url = "" Then Return "about:blank"
             If IO.Path.IsPathRooted(url) Then Return New Uri(IO.Path.GetFullPath(url)).AbsoluteUri
-            If Not url.Contains(":") Then url = "http://" & url
+            If Not url.Contains("://") And Not url.StartsWith("about:") Then url = "http://" & url
             Return New Uri(url).AbsoluteUri
         End Function
 
         ''' <summary>
-        ''' Loads the page: file: addresses from disk, http: only from this machine. Any other host
-        ''' is not contacted.
+        ''' Loads the page: file: addresses from disk, http: only from this machine and only when
+        ''' not offline. Any other host is not contacted.
         ''' </summary>
-        Friend Sub Load(ByVal url As String)
+        Friend Sub Load(ByVal url As String, Optional ByVal offline As Boolean = False)
             Try
                 Address = Resolve(url)
                 Dim u As New Uri(Address)
@@ -175,6 +188,8 @@ Namespace Global.mshtml
                     Html = ""
                 ElseIf u.IsFile Then
                     Html = IO.File.ReadAllText(u.LocalPath)
+                ElseIf offline And (u.Scheme = "http" Or u.Scheme = "https") Then
+                    Html = "<title>Not available offline</title>This page is not available offline: " & Address
                 ElseIf (u.Scheme = "http" Or u.Scheme = "https") And u.IsLoopback Then
                     Using client As New Net.WebClient
                         Html = client.DownloadString(u)
@@ -193,12 +208,37 @@ Namespace Global.mshtml
 
         Friend Sub ShowText(ByVal page As String)
             If Box Is Nothing Then Exit Sub
-            Dim t As String = Regex.Replace(page, "<(script|style|title)[^>]*>.*?</\1>", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim t As String = PopupLink.Replace(page, Function(m) m.Groups(1).Value & " " & LinkAddress(m))
+            t = Regex.Replace(t, "<(script|style|title)[^>]*>.*?</\1>", "", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             t = Regex.Replace(t, "\s+", " ")
             t = Regex.Replace(t, "<(br|/p|/h\d|/div|/li|/tr|/center)[^>]*>", vbLf, RegexOptions.IgnoreCase)
             t = Net.WebUtility.HtmlDecode(Regex.Replace(t, "<[^>]*>", ""))
             Box.Text = Regex.Replace(t, " *\n *", vbLf).Trim()
         End Sub
+
+        ' The address a pop-up link leads to, from its href and this page's address.
+        Private Function LinkAddress(ByVal link As Match) As String
+            Dim href As String = Regex.Match(link.Value, "\bhref\s*=\s*[""']?([^""'\s>]*)", RegexOptions.IgnoreCase).Groups(1).Value
+            Return New Uri(New Uri(Address), href).AbsoluteUri
+        End Function
+
+        ' Makes the pop-up link to this address the active element, as a click on it does in IE.
+        Friend Function Activate(ByVal url As String) As Boolean
+            For Each m As Match In PopupLink.Matches(Html)
+                If LinkAddress(m) = url Then
+                    Active = New HTMLElementClass(Nothing, m.Groups(1).Value, m.Value)
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+
+        ' The element that has the focus: the last clicked link, else the body.
+        Public ReadOnly Property activeElement As IHTMLElement
+            Get
+                Return If(Active, Body_)
+            End Get
+        End Property
 
         Public ReadOnly Property title As String Implements IHTMLDocument2.title
             Get

@@ -109,6 +109,54 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
+    ' A click on the address that a page shows for a link that opens a new window.
+    Private Shared Sub ClickPopupLink(ByVal tab As TabPage, ByVal address As String)
+        Main.ctlTab.SelectedTab = tab
+        Raise(tab.Controls(0).Controls(0), "OnLinkClicked", New LinkClickedEventArgs(address))
+    End Sub
+
+    <Fact>
+    Public Sub APopupLinkOpensInANewSelectedTab()
+        Dim page As String = IO.Path.Combine(Pages, "popup.html")
+        IO.File.WriteAllText(page, "<a href=""" & Url(PageB) & """ target=""_blank"">B</a> <a href=""http://localhost:1/far/page"" target=_blank>Far</a>")
+        Dim opener As TabPage = Nothing
+        Run(Sub()
+                Main.mnuNewTab.PerformClick()
+                Go(page)
+                opener = Main.ctlTab.SelectedTab
+                Dim tabs As Integer = Main.ctlTab.TabPages.Count
+                ClickPopupLink(opener, Url(PageB))
+                Assert.Equal(tabs + 1, Main.ctlTab.TabPages.Count)
+                Assert.Equal(Url(PageB), Browser.LocationURL)
+                Assert.Equal(Url(page), CType(opener.Controls(0), AxSHDocVw.AxWebBrowser).LocationURL)
+                Main.mnuSBA.Checked = True
+            End Sub)
+        Dim spoken As String = Output(Sub() ClickPopupLink(opener, "http://localhost:1/far/page"))
+        Run(Sub()
+                Main.mnuSBA.Checked = False
+                Assert.Equal("http://localhost:1/", Browser.LocationURL)
+            End Sub)
+        Assert.Contains("Speak: navigating to localhost:1", spoken)
+    End Sub
+
+    <Fact>
+    Public Sub WorkOfflineLoadsNoHttpPageInOpenOrNewTabsButFiles()
+        Run(Sub()
+                Main.mnuNewTab.PerformClick()
+                Main.mnuWoffline.PerformClick()
+                Go("http://localhost:1/")
+                Assert.StartsWith("This page is not available offline", PageText())
+                Main.mnuNewTab.PerformClick()
+                Go("http://localhost:1/")
+                Assert.StartsWith("This page is not available offline", PageText())
+                Go(PageA)
+                Assert.Equal("Alpha text", PageText())
+                Main.mnuWoffline.PerformClick()
+                Go("http://localhost:1/")
+                Assert.StartsWith("The page cannot be displayed", PageText())
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub OpenShowsTheChosenFileInTheCurrentTab()
         Run(Sub() Main.mnuNewTab.PerformClick())

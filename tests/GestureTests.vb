@@ -12,11 +12,7 @@ Public Class GestureTests
             Cursor.Position = p
             Filter(WM_MOUSEMOVE)
         Next
-        Try
-            Filter(WM_RBUTTONUP)
-        Catch ex As EntryPointNotFoundException
-            ' An accepted gesture posts a new button-up through user32's PostMessage, which Mono lacks.
-        End Try
+        Filter(WM_RBUTTONUP)
     End Sub
 
     Private Shared Sub Filter(ByVal msg As Integer)

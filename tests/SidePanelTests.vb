@@ -63,6 +63,13 @@ Public Class SidePanelTests
         Assert.Contains("ShellUIHelper.AddDesktopComponent " & Url(PageA) & " website", written)
     End Sub
 
+    <Fact>
+    Public Sub ShowInternetCacheReportsTheMissingCacheFolderAsViewShowCacheDoes()
+        Dim shown As List(Of String) = Answering(DialogResult.OK, Sub() ClickLink("show_cache"))
+        Assert.Equal(Answering(DialogResult.OK, Sub() Main.mnuScache.PerformClick()), shown)
+        Assert.Contains("file name has not been provided", shown.Single())
+    End Sub
+
     Private Shared ReadOnly Property MainOptionsForm As Form
         Get
             Return InternetExploder.My.MyProject.Forms.MainOptions
@@ -121,6 +128,10 @@ Public Class SidePanelTests
     <Fact>
     Public Sub SearchOpensTheChosenEnginesAddressInANewTab()
         Run(Sub()
+                For Each item As ToolStripItem In {Main.cboAddy, Main.tsG, Main.tsSrc, Main.txtSrc, Misc.DEC.icoComboHost}
+                    Assert.Equal(ToolStripItemPlacement.Main, item.Placement)
+                Next
+                Assert.Equal(150, Main.txtSrc.Width)
                 Dim tabs As Integer = Main.ctlTab.TabPages.Count
                 Main.txtSrc.Text = " new york "
                 Misc.DEC.icoCombo.SelectedIndex = -1

@@ -20,10 +20,16 @@ Public Class StartTests
     Public Sub FirstStartWritesDefaultsThatTheNextStartLoads()
         Run(Sub()
                 Registry.LocalMachine.DeleteSubKeyTree(AppKey, False)
+                For Each list In {"blacklist.dat", "BlackList.dat"}
+                    IO.File.Delete(IO.Path.Combine(Application.StartupPath, list))
+                Next
                 Misc.STP.RunFirst()
                 Assert.Equal(1, Setting("ShowTTSMessage"))
                 Assert.Equal(0, Setting("SOBA"))
-                Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "BlackList.dat")))
+                Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "blacklist.dat")))
+                Main.mnuSBL.PerformClick()
+                Assert.Equal(0, InternetExploder.My.MyProject.Forms.BlackList.bList.Items.Count)
+                InternetExploder.My.MyProject.Forms.BlackList.Close()
 
                 Registry.SetValue("HKEY_LOCAL_MACHINE\" & AppKey, "SOBA", 1)
                 Misc.STP.RunFirst()

@@ -15,6 +15,7 @@ Public Module UI
     Public ReadOnly Pages As String = Path.Combine(Path.GetTempPath(), "ie-test-pages")
     Public ReadOnly PageA As String = Page("a.html", "<html><head><title>Page A</title></head><body><p>Alpha text</p></body></html>")
     Public ReadOnly PageB As String = Page("b.html", "<html><head><title>Page B</title></head><body>Bravo text</body></html>")
+    Public ReadOnly PageC As String = Page("c.html", "<html><head><title>Page C</title></head><body>Charlie text</body></html>")
     Private ReadOnly Context As SynchronizationContext = StartThread()
     ' What the main window showed once it had loaded.
     Public StartTabs As Integer, StartAddress, StartCaption As String
@@ -162,6 +163,11 @@ Public Module UI
     Public Function Setting(ByVal name As String) As Object
         Return Registry.GetValue("HKEY_LOCAL_MACHINE\" & AppKey, name, Nothing)
     End Function
+
+    ''' <summary>Holds a mouse button down as a real press does for Mono (Control.MouseButtons).</summary>
+    Public Sub HoldMouse(ByVal button As MouseButtons)
+        GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUIX11").GetField("MouseState", BindingFlags.NonPublic Or BindingFlags.Static).SetValue(Nothing, button)
+    End Sub
 
     ''' <summary>Raises a control's protected event method (a click on a tree, for one).</summary>
     Public Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)

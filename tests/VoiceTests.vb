@@ -70,6 +70,25 @@ Public Class VoiceTests
         Assert.Equal(0, Setting("ShowTTSMessage"))
     End Sub
 
+    ' These phrases are heard where the Security menu shows (Windows XP SP2).
+    <Fact>
+    Public Sub RestrictActiveControlsOnChecksAndOffUnchecks()
+        Store("UseTTS", 1)
+        Run(Sub()
+                Misc.STP.IsXPSP2 = True
+                Main.mnuVcommands.PerformClick()
+                Hear("restrict active controls on")
+                Application.DoEvents()
+                Assert.True(Main.mnuRAX.Checked)
+                Hear("restrict active controls off")
+                Application.DoEvents()
+                Assert.False(Main.mnuRAX.Checked)
+                Main.mnuVcommands.PerformClick()
+                Main.mnuUSB.Checked = False
+                Misc.STP.IsXPSP2 = False
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub ReadItToMeSpeaksTheSelectedText()
         Dim spoken As String = Output(Sub()

@@ -63,7 +63,8 @@ Namespace Gestures
                             ' through and does not start or end a gesture.
                             Dim GestureLparam As Integer = &H7FFF7FFF
 
-                            PostMessage(m.HWnd, WM_RBUTTONUP, CInt(m.WParam.ToInt32), GestureLparam)
+                            ' PostMessage is a Windows call, made only on Windows.
+                            If Environment.OSVersion.Platform = PlatformID.Win32NT Then PostMessage(m.HWnd, WM_RBUTTONUP, CInt(m.WParam.ToInt32), GestureLparam)
 
                         End If
 
