@@ -20,12 +20,14 @@ Public Class MainOptionsTests
 
     <Fact>
     Public Sub AStartWithSettingsKeepsMainOptionsHiddenUntilOpenedOnThem()
-        Registry.SetValue("HKEY_LOCAL_MACHINE\" & AppKey, "Mouse Gestures", 1)
         Run(Sub()
+                Registry.SetValue("HKEY_LOCAL_MACHINE\" & AppKey, "Mouse Gestures", 1)
                 Options = Nothing
                 Misc.STP.RunFirst()
                 Assert.False(Mapped(Options))
                 Main.mnuMoptions.PerformClick()
+            End Sub)
+        Run(Sub()
                 Assert.True(Mapped(Options))
                 Assert.True(Options.cbxEnableGestures.Checked)
                 Options.Close()

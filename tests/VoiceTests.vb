@@ -73,8 +73,8 @@ Public Class VoiceTests
     ' These phrases are heard where the Security menu shows (Windows XP SP2).
     <Fact>
     Public Sub RestrictActiveControlsOnChecksAndOffUnchecks()
-        Store("UseTTS", 1)
         Run(Sub()
+                Store("UseTTS", 1)
                 Misc.STP.IsXPSP2 = True
                 Main.mnuVcommands.PerformClick()
                 Hear("restrict active controls on")
