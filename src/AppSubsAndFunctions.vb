@@ -94,7 +94,7 @@ Public Class AppSubsAndFunctions
 
         Link = Trim(Left(e, pX))
         If Left(Link, 1) = "/" Then
-            Link = Browser.LocationURL.ToString + Link
+            Link = New Uri(New Uri(Browser.LocationURL.ToString), Link).AbsoluteUri
         End If
         Return Link
     End Function
@@ -225,7 +225,7 @@ Public Class AppSubsAndFunctions
         Try
             Files = Directory.GetFiles(System.Environment.GetFolderPath(Folder))
             For Each cacheFile As String In Files
-                If InStr(cacheFile, "/", CompareMethod.Text) Then
+                If InStr(cacheFile, Path.DirectorySeparatorChar, CompareMethod.Text) Then
                     File.Delete(cacheFile)
                 End If
             Next cacheFile

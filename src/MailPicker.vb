@@ -19,6 +19,7 @@ Public Class MailPicker
         End With
 
         txtClient.Text = OFD.FileName
+        OFD.Dispose()
 
     End Sub
 
@@ -36,9 +37,12 @@ Public Class MailPicker
         My.Computer.Registry.SetValue(DEC.AppRegKey, "Mail Client", txtClient.Text)
         Me.Hide()
         If txtClient.Text <> "" Then
-            ' Throws if the path cannot be started. The form is already hidden but not yet closed
-            ' when that happens.
-            Process.Start(txtClient.Text)
+            ' A path that cannot be started is reported, and the form still closes.
+            Try
+                Process.Start(txtClient.Text)
+            Catch ex As Exception
+                MsgBox(ex.Message.ToString)
+            End Try
         End If
         Me.Close()
 

@@ -79,15 +79,14 @@ Partial Public Class Main
     Private Sub mnuImportFavorites_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuIFvr.Click
 
         If DEC.SOBA = True Then SPK.Speak("import i e favorites")
-        Dim fld As New FolderBrowserDialog
-        fld.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
-        ' The dialog result is not checked. On cancel, SelectedPath stays the Favorites folder set
-        ' above.
-        fld.ShowDialog()
+        Dim fld As New OpenFileDialog
+        fld.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        ' Cancelling the dialog imports nothing.
+        If fld.ShowDialog() <> DialogResult.OK Then Exit Sub
         Dim mSH As New SHDocVw.ShellUIHelper
         Try
-            ' True imports into the favorites from the chosen path.
-            mSH.ImportExportFavorites(True, fld.SelectedPath)
+            ' True imports into the favorites from the chosen file.
+            mSH.ImportExportFavorites(True, fld.FileName)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
@@ -98,14 +97,14 @@ Partial Public Class Main
         If DEC.SOBA = True Then SPK.Speak("export i e favorites")
 
 
-        Dim fld As New FolderBrowserDialog
-        fld.SelectedPath = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
-        fld.ShowDialog()
+        Dim fld As New SaveFileDialog
+        fld.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Favorites)
+        If fld.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         Dim mSH As New SHDocVw.ShellUIHelper
         Try
-            ' False exports the favorites to the chosen path.
-            mSH.ImportExportFavorites(False, fld.SelectedPath)
+            ' False exports the favorites to the chosen file.
+            mSH.ImportExportFavorites(False, fld.FileName)
         Catch ex As Exception
             MsgBox(ex.Message.ToString)
         End Try
@@ -126,15 +125,15 @@ Partial Public Class Main
             fbox.Filter = "HTML Files (*.htm)|*.htm|HTML Files (*.html)|*.html|PDF (*.pdf)|*.pdf|TextFiles(*.txt)|*.txt|Gif Files (*.gif)|*.gif|JPEG Files (*.jpg)|*.jpeg|PNG Files (*.png)|*.png|Art Files (*.art)|*.art|AU Fles (*.au)|*.au|AIFF Files (*.aif|*.aiff|XBM Files (*.xbm)|*.xbm|All Files (*.*)|*.*"
             fbox.Title = "Open local file.."
             fbox.ShowDialog()
-            ' On cancel FileName stays empty, so no navigation happens. Any failure here is
-            ' swallowed silently.
+            ' On cancel FileName stays empty, so no navigation happens. A failure here is shown
+            ' in a message box.
             If fbox.FileName > "" Then
                 Dim IE As AxSHDocVw.AxWebBrowser
                 IE = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
                 IE.Navigate(fbox.FileName)
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message.ToString)
         End Try
     End Sub
 
@@ -466,7 +465,9 @@ Partial Public Class Main
                 subnode.ImageIndex = 0
                 subnode.SelectedImageIndex = 1
                 subnode.Text = ar(last)
+                subnode.Tag = f
                 mNode.Nodes.Add(subnode)
+                LoadSubFolders(subnode, f)
 
             Next
             mFolders = IO.Directory.GetFiles(mPath)
@@ -499,7 +500,7 @@ Partial Public Class Main
         Dim fline As String
         Dim xline() As String
         Try
-            fs = New IO.FileStream(mPath, IO.FileMode.Open)
+            fs = New IO.FileStream(mPath, IO.FileMode.Open, IO.FileAccess.Read)
             sr = New IO.StreamReader(fs)
             lb = New ListBox
             lb.Items.Clear()
@@ -536,7 +537,8 @@ Partial Public Class Main
     Private Sub tv_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Tv.DoubleClick
         Dim mSite As AxSHDocVw.AxWebBrowser
         mSite = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
-        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Then
+        If CurNode Is Nothing Then Exit Sub
+        If InStr(CurNode.Tag, "http://", CompareMethod.Text) Or InStr(CurNode.Tag, "https://", CompareMethod.Text) Then
             mSite.Navigate(CurNode.Tag)
 
         End If

@@ -249,7 +249,11 @@ Partial Public Class Main
         ' is False, so a missing value and an empty value both lead to the prompt.
         Dim emailprgm As String = My.Computer.Registry.GetValue(DEC.AppRegKey, "Mail Client", Nothing)
         If emailprgm <> "" Then
-            Process.Start(emailprgm)
+            Try
+                Process.Start(emailprgm)
+            Catch ex As Exception
+                MsgBox(ex.Message.ToString)
+            End Try
         Else
             Dim Response As String = MsgBox("You do not currently have a mail client set for this application." & vbCrLf & "Would you like to set one now?", MsgBoxStyle.YesNo)
             ' Only a Yes answer opens the picker. No answer leaves the setting unset.
@@ -267,14 +271,14 @@ Partial Public Class Main
     Sub w_ProgressChange(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent)
         'MAX=100% LOAD VALUE
         pBar.Maximum = e.progressMax
-        'CURRENT LOAD VALUE
-        pBar.Value = e.progress
+        'CURRENT LOAD VALUE, kept inside the bar's range (the control sends -1 when loading ends)
+        pBar.Value = Math.Max(0, Math.Min(e.progress, e.progressMax))
     End Sub
 #End Region
 #Region "Blacklist"
     ''' <summary>
-    ''' Both the blacklist check and the replacement page act on the selected tab's browser and its
-    ''' current LocationURL.
+    ''' The blacklist check reads the address being opened; the replacement page is written into
+    ''' the selected tab's current page.
     ''' </summary>
     Sub w_BeforeNavigate2(ByVal sender As Object, ByVal e As AxSHDocVw.DWebBrowserEvents2_BeforeNavigate2Event)
         ' The animation timer starts on every navigation, including one that is then blocked.
@@ -288,7 +292,7 @@ Partial Public Class Main
         doc = browser.Document
 
         'Checking to see if the site is in the blacklist here
-        If CheckBlackList(browser.LocationURL) Then
+        If CheckBlackList(e.uRL) Then
             ' Stops the pending load first so it cannot replace the notice written into the page
             ' below.
             browser.Stop()
@@ -365,16 +369,16 @@ Partial Public Class Main
                     ' Keeps the text before the first "/". "example.com/page" has "/" at 11, which
                     ' gives "example.com".
                     link = Strings.Left(link, link.IndexOf("/"))
-                    SPK.Speak("navigating to " & link)
-                    ASF.NewTabPage(link)
                 End If
+                SPK.Speak("navigating to " & link)
+                ASF.NewTabPage(link)
             ElseIf InStr(link, "://") Then
                 link = Mid(link, link.IndexOf("://") + 4)
                 If InStr(link, "/") Then
                     link = Strings.Left(link, link.IndexOf("/"))
-                    SPK.Speak("navigating to " & link)
-                    ASF.NewTabPage(link)
                 End If
+                SPK.Speak("navigating to " & link)
+                ASF.NewTabPage(link)
             Else
                 ' link's one or the other or it's nothin but link....
                 SPK.Speak("navigating to " & link)

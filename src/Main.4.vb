@@ -18,14 +18,14 @@ Partial Public Class Main
         ''' SizeParamIndex:=1 makes cCmds the length of the prgCmds array.
         ''' </summary>
         Sub QueryStatus(ByRef pguidCmdGroup As Guid, ByVal cCmds As UInt32, <MarshalAs(UnmanagedType.LPArray, SizeParamIndex:=1)> _
-                        ByVal prgCmds As OLECMD, ByRef pCmdText As OLECMDTEXT)
+                        ByVal prgCmds() As OLECMD, ByRef pCmdText As OLECMDTEXT)
 
-        Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As Int64, ByVal nCmdExecOpt As Int64, ByRef pvaIn As Object, ByRef pvaOut As Object)
+        Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As UInt32, ByVal nCmdExecOpt As UInt32, ByRef pvaIn As Object, ByRef pvaOut As Object)
     End Interface
 
     Public Structure OLECMD
-        Public cmdID As Long
-        Public cmdf As ULong
+        Public cmdID As UInt32
+        Public cmdf As UInt32
     End Structure
 
     <StructLayoutAttribute(LayoutKind.Sequential)> _

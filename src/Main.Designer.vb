@@ -200,7 +200,7 @@ Partial Class Main
         '
         Me.mnuExit.Image = My.Resources.Resources.stop_
         Me.mnuExit.Name = "mnuExit"
-        Me.mnuExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
         Me.mnuExit.Size = New System.Drawing.Size(192, 22)
         Me.mnuExit.Text = "E&xit"
         '

@@ -133,7 +133,7 @@ Public Class MainOptions
             ' The URL of the selected tab is only copied in when the text box is not empty.
             If txtHomePage.Text.Length <> 0 Then
                 Dim bwsr As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(Main.ctlTab.SelectedTab)
-                txtHomePage.Text = bwsr.Document.Url.OriginalString.ToString
+                txtHomePage.Text = bwsr.Document.url
             End If
         ElseIf cbxHPage.Checked = False = True Then
             txtHomePage.Text = ASF.GetStartPage
@@ -172,6 +172,10 @@ Public Class MainOptions
         If PNT.RecShowing = True Then
             PNT.HPRectangle(PNT.RecShowing, g)
         End If
+        myBrush.Dispose()
+        myPenInn.Dispose()
+        myPenOut.Dispose()
+        g.Dispose()
     End Sub
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.Close()

@@ -111,9 +111,10 @@ Module Misc
         Dim SearchStr, loc As String
         SearchStr = Main.txtSrc.Text
         SearchStr = Trim(SearchStr)
+        ' UrlEncode escapes &, # and + and turns each space into +, so a trimmed "new york" becomes
+        ' "new+york" and "a  b" becomes "a++b"; the loop below then finds no space.
+        SearchStr = Net.WebUtility.UrlEncode(SearchStr)
 
-        ' Replace swaps every space at once, so the loop runs once; a trimmed "new york" becomes
-        ' "new+york" and "a  b" becomes "a++b".
         If InStr(SearchStr, " ") Then
 
             While Not InStr(SearchStr, " ") = 0
@@ -158,7 +159,7 @@ Module Misc
                     Next
                 Catch ex As FileIO.MalformedLineException
                     ' The bad line is reported and reading continues with the next line.
-                    MsgBox("Line " & ex.Message & "is not valid and will be skipped.")
+                    MsgBox("Line " & ex.LineNumber & " is not valid and will be skipped.")
                 End Try
             End While
         End Using
@@ -295,18 +296,18 @@ Module Misc
             Select Case gesture
                 Case Gestures.GestureType.Up
                 Case Gestures.GestureType.Down
-                Case Gestures.GestureType.Left
+                Case Gestures.GestureType.Right
                     If DEC.SOBA = True Then SPK.Speak("navigating forward")
                     xBrowser.GoForward()
-                Case Gestures.GestureType.Right
+                Case Gestures.GestureType.Left
                     If DEC.SOBA = True Then SPK.Speak("navigating backward")
                     xBrowser.GoBack()
-                Case Gestures.GestureType.UpAndRight
-                Case Gestures.GestureType.RightAndUp
-                Case Gestures.GestureType.LeftAndUp
                 Case Gestures.GestureType.UpAndLeft
+                Case Gestures.GestureType.LeftAndUp
+                Case Gestures.GestureType.RightAndUp
+                Case Gestures.GestureType.UpAndRight
                     System.Diagnostics.Process.Start(Application.StartupPath & "\ultra browse.exe")
-                Case Gestures.GestureType.DownAndRight
+                Case Gestures.GestureType.DownAndLeft
                     Dim SayExit As Boolean
                     If DEC.SOBA = True And DEC.VoiceEnabled = True Then
                         SayExit = 1
@@ -329,10 +330,10 @@ Module Misc
                             MsgBox("Be more careful with your mouse gestures next time..", MsgBoxStyle.Information)
                         End If
                     End If
-                Case Gestures.GestureType.RightAndDown
                 Case Gestures.GestureType.LeftAndDown
+                Case Gestures.GestureType.RightAndDown
                 ' This gesture ends the application without asking.
-                Case Gestures.GestureType.DownAndLeft
+                Case Gestures.GestureType.DownAndRight
                     End
                 Case Else
             End Select
@@ -343,8 +344,8 @@ Module Misc
 
     Public Sub EnableGestures(ByVal MEnabled As Boolean)
         If MEnabled = True Then
-            ' Each enable creates a new filter; disabling removes only the one held in
-            ' GestureFilter.
+            ' Each enable replaces the filter held in GestureFilter, which disabling removes.
+            Application.RemoveMessageFilter(GestureFilter)
             GestureFilter = New GestureFilter
             Application.AddMessageFilter(GestureFilter)
         ElseIf MEnabled = False Then

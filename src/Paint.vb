@@ -14,7 +14,7 @@ Public Class Paint
         Dim g As Graphics = e.Graphics
         g.SmoothingMode = SmoothingMode.AntiAlias
         e.Graphics.CompositingQuality = CompositingQuality.GammaCorrected
-        Dim rect As New Rectangle(0, 0, MainOptions.ClientRectangle.Width, MainOptions.ClientRectangle.Width)
+        Dim rect As New Rectangle(0, 0, MainOptions.ClientRectangle.Width, MainOptions.ClientRectangle.Height)
         Dim MyBrush As New LinearGradientBrush(rect, Color.LightBlue, Color.Blue, LinearGradientMode.ForwardDiagonal)
         g.FillRectangle(MyBrush, rect)
         Dim rect2 As New Rectangle(5, 5, MainOptions.ClientRectangle.Width - 10, MainOptions.ClientRectangle.Height - 10)
@@ -124,6 +124,8 @@ Public Class Paint
         Dim rectA As New Rectangle(280, 50, 270, 90)
         Dim pA As New Pen(Color.White)
         g.DrawRectangle(pA, rectA)
+        pA.Dispose()
+        g.Dispose()
     End Sub
 
     Public Sub PaintStrip(ByVal sender As Object, ByVal e As PaintEventArgs)

@@ -8,6 +8,7 @@
 Namespace Global.AxSHDocVw
 
     Public Class DWebBrowserEvents2_BeforeNavigate2Event
+        Public uRL As Object
     End Class
 
     Public Class DWebBrowserEvents2_NavigateComplete2Event
@@ -106,10 +107,16 @@ Namespace Global.AxSHDocVw
             If Not args.cancel Then Navigate(e.LinkText)
         End Sub
 
-        ' BeforeNavigate2 is raised while LocationURL is still the page being left.
+        ' BeforeNavigate2 is raised with the address to open, while LocationURL is still the page
+        ' being left.
         Private Function Go(ByVal URL As String) As Boolean
             Stopped = False
-            RaiseEvent BeforeNavigate2(Me, New DWebBrowserEvents2_BeforeNavigate2Event)
+            Dim target As String = URL
+            Try
+                target = mshtml.HTMLDocumentClass.Resolve(URL)
+            Catch ex As Exception
+            End Try
+            RaiseEvent BeforeNavigate2(Me, New DWebBrowserEvents2_BeforeNavigate2Event With {.uRL = target})
             If Stopped Then Return False
             Open(URL)
             Return True
@@ -118,7 +125,7 @@ Namespace Global.AxSHDocVw
         Private Sub Open(ByVal URL As String)
             Doc = New mshtml.HTMLDocumentClass(Box)
             Doc.Load(URL, Offline)
-            _LocationURL = Doc.Url.AbsoluteUri
+            _LocationURL = Doc.url
             _LocationName = If(Doc.title <> "", Doc.title, LocationURL)
             RaiseEvent ProgressChange(Me, New DWebBrowserEvents2_ProgressChangeEvent With {.progress = 100, .progressMax = 100})
             RaiseEvent NavigateComplete2(Me, New DWebBrowserEvents2_NavigateComplete2Event)

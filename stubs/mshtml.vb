@@ -246,9 +246,9 @@ Namespace Global.mshtml
             End Get
         End Property
 
-        Public ReadOnly Property Url As Uri
+        Public ReadOnly Property url As String
             Get
-                Return New Uri(Address)
+                Return Address
             End Get
         End Property
 
@@ -316,10 +316,10 @@ Namespace Global.mshtml
             Return True
         End Function
 
-        Public Sub QueryStatus(ByRef pguidCmdGroup As Guid, ByVal cCmds As UInteger, ByVal prgCmds As Global.InternetExploder.Main.OLECMD, ByRef pCmdText As Global.InternetExploder.Main.OLECMDTEXT) Implements Global.InternetExploder.Main.IOleCommandTarget.QueryStatus
+        Public Sub QueryStatus(ByRef pguidCmdGroup As Guid, ByVal cCmds As UInteger, ByVal prgCmds() As Global.InternetExploder.Main.OLECMD, ByRef pCmdText As Global.InternetExploder.Main.OLECMDTEXT) Implements Global.InternetExploder.Main.IOleCommandTarget.QueryStatus
         End Sub
 
-        Public Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As Long, ByVal nCmdExecOpt As Long, ByRef pvaIn As Object, ByRef pvaOut As Object) Implements Global.InternetExploder.Main.IOleCommandTarget.Exec
+        Public Sub Exec(ByRef pguidCmdGroup As Guid, ByVal nCmdId As UInteger, ByVal nCmdExecOpt As UInteger, ByRef pvaIn As Object, ByRef pvaOut As Object) Implements Global.InternetExploder.Main.IOleCommandTarget.Exec
             If pguidCmdGroup <> CGID_IWebBrowser Or nCmdId < 1 Or nCmdId > 3 Then
                 Throw New Runtime.InteropServices.COMException("Unknown command", &H80040100)
             End If

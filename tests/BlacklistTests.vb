@@ -15,7 +15,7 @@ Public Class BlacklistTests
     End Function
 
     <Fact>
-    Public Sub AddedPagesAreListedAndLeavingThemIsRestricted()
+    Public Sub AddedPagesAreListedAndOpeningThemIsRestricted()
         Run(Sub()
                 List("")
                 Main.mnuNewTab.PerformClick()
@@ -28,8 +28,10 @@ Public Class BlacklistTests
                 Browser.Navigate(PageA)
                 Main.mnuA2BL.PerformClick()
                 Assert.Equal({Url(PageB), Url(PageA)}, Listed())
+                Browser.Navigate(PageC)
+                Assert.Equal(Url(PageC), Browser.LocationURL)
                 Browser.Navigate(PageB)
-                Assert.Equal(Url(PageA), Browser.LocationURL)
+                Assert.Equal(Url(PageC), Browser.LocationURL)
                 Assert.Contains("This site has been restricted", Browser.Document.body.innerHTML)
             End Sub)
         Run(Sub()

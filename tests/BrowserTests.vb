@@ -21,6 +21,8 @@ Public Class BrowserTests
                 Assert.Equal(Url(PageA), Main.cboAddy.Text)
                 Assert.Equal("Page A  -  Internet Exploder", Main.Text)
                 Assert.Equal("Alpha text", PageText())
+                ' The control ends each load with progress -1.
+                Main.w_ProgressChange(Browser, New AxSHDocVw.DWebBrowserEvents2_ProgressChangeEvent With {.progress = -1, .progressMax = 100})
                 Go(PageB)
                 Main.tsB.PerformClick()
                 Assert.Equal(Url(PageA), Browser.LocationURL)
@@ -56,6 +58,14 @@ Public Class BrowserTests
                 Main.mnuCt.PerformClick()
                 Main.mnuPst.PerformClick()
                 Assert.Equal("Alpha text", PageText())
+                ' Ctrl+X in the address box is the box's own cut, not a menu's shortcut (the
+                ' program's Exit is unhooked while the key is tried).
+                Dim exitItem As ToolStripMenuItem = Main.mnuExit
+                Main.mnuExit = Nothing
+                Dim key As Message = Message.Create(Main.cboAddy.ComboBox.Handle, &H100, New IntPtr(Keys.X), IntPtr.Zero)
+                Dim taken As Boolean = GetType(ToolStripManager).GetMethod("ProcessCmdKey", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {key, Keys.Control Or Keys.X})
+                Main.mnuExit = exitItem
+                Assert.False(taken)
             End Sub)
     End Sub
 
@@ -118,7 +128,7 @@ Public Class BrowserTests
     <Fact>
     Public Sub APopupLinkOpensInANewSelectedTab()
         Dim page As String = IO.Path.Combine(Pages, "popup.html")
-        IO.File.WriteAllText(page, "<a href=""" & Url(PageB) & """ target=""_blank"">B</a> <a href=""http://localhost:1/far/page"" target=_blank>Far</a>")
+        IO.File.WriteAllText(page, "<a href=""" & New Uri(PageB).AbsolutePath & """ target=""_blank"">B</a> <a href=""http://localhost:1/far/page"" target=_blank>Far</a>")
         Dim opener As TabPage = Nothing
         Run(Sub()
                 Main.mnuNewTab.PerformClick()

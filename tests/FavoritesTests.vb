@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports InternetExploder
 Imports Microsoft.Win32
 
@@ -13,9 +14,37 @@ Public Class FavoritesTests
                 Main.Tv.SelectedNode = favorite
                 Raise(Main.Tv, "OnDoubleClick", EventArgs.Empty)
                 Assert.Equal("http://localhost:1/favorite", Browser.LocationURL)
+                favorite.Tag = "https://localhost:1/secure"
+                Raise(Main.Tv, "OnDoubleClick", EventArgs.Empty)
+                Assert.Equal("https://localhost:1/secure", Browser.LocationURL)
                 favorite.Remove()
+                ' A double click before any favorite was selected does nothing.
+                Main.GetType().GetField("CurNode", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Main, Nothing)
+                Raise(Main.Tv, "OnDoubleClick", EventArgs.Empty)
                 Main.mnuFvr.PerformClick()
             End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FavoritesShowInTheirFoldersAtEveryDepth()
+        Dim favorites As String = IO.Path.Combine(Pages, "Favorites")
+        IO.Directory.CreateDirectory(IO.Path.Combine(favorites, "One", "Two"))
+        IO.File.WriteAllText(IO.Path.Combine(favorites, "One", "Two", "Deep.url"), "[InternetShortcut]" & vbCrLf & "URL=http://localhost:1/deep" & vbCrLf)
+        Run(Sub()
+                Dim root As New TreeNode("Favorites")
+                Main.GetType().GetMethod("LoadSubFolders", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Main, {root, favorites})
+                Assert.Equal("http://localhost:1/deep", root.Nodes(0).Nodes(0).Nodes(0).Tag)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExportAndImportUseTheChosenFileAndCancelDoesNothing()
+        Dim file As String = IO.Path.Combine(Pages, "favorites.htm")
+        IO.File.Delete(file)
+        Assert.Equal("", Output(Sub() Choosing(Nothing, Sub() Main.mnuExFvr.PerformClick())))
+        Assert.Equal("ShellUIHelper.ImportExportFavorites False " & file, Output(Sub() Choosing(file, Sub() Main.mnuExFvr.PerformClick())).Trim())
+        IO.File.WriteAllText(file, "<html></html>")
+        Assert.Equal("ShellUIHelper.ImportExportFavorites True " & file, Output(Sub() Choosing(file, Sub() Main.mnuIFvr.PerformClick())).Trim())
     End Sub
 
     ' There is no Favorites, Cookies, History or cache folder on this system.

@@ -33,9 +33,12 @@ Public Class GestureTests
         Assert.Equal({"This is the first time a mouse gesture has been performed." & vbCrLf & "Do you want mouse gestures to remain enabled?"},
                      Answering(DialogResult.Yes, Sub() Drag(New Point(500, 300), New Point(300, 300))))
         Run(Sub()
+                Dim reported As New List(Of Gestures.GestureType)
+                AddHandler Misc.GestureFilter.Gestures, Sub(sender, args) reported.Add(args.GestureType)
                 Assert.Equal(Url(PageA), Browser.LocationURL)
                 Drag(New Point(300, 300), New Point(500, 300))
                 Assert.Equal(Url(PageB), Browser.LocationURL)
+                Assert.Equal(Gestures.GestureType.Right, reported.Single())
             End Sub)
         Assert.Equal(1, Setting("Mouse Gestures"))
         Dim asked As List(Of String) = Answering(DialogResult.No, Sub() Drag(New Point(400, 300), New Point(400, 340), New Point(400, 380), New Point(400, 400), New Point(350, 400), New Point(300, 400)))

@@ -115,6 +115,16 @@ Public Class SidePanelTests
         IO.File.Delete(started)
         Assert.Empty(Answering(DialogResult.No, Sub() Main.tsE.PerformClick()))
         WaitFor(started)
+        ' A client that was moved away is reported, by Check Email and by the picker, which closes.
+        IO.File.Delete(client)
+        Assert.Single(Answering(DialogResult.OK, Sub() Main.tsE.PerformClick()))
+        Dim moved = InternetExploder.My.MyProject.Forms.MailPicker
+        Assert.Single(Answering(DialogResult.OK, Sub()
+                                                      moved.Show()
+                                                      moved.txtClient.Text = client
+                                                      moved.btnOK.PerformClick()
+                                                  End Sub))
+        Assert.True(moved.IsDisposed)
     End Sub
 
     Private Shared Sub WaitFor(ByVal file As String)

@@ -117,12 +117,18 @@ Public Module UI
         Return texts
     End Function
 
-    ''' <summary>Runs action on the UI thread, choosing file in each file dialog it opens.</summary>
+    ''' <summary>
+    ''' Runs action on the UI thread, choosing file in each file dialog it opens (Nothing cancels it).
+    ''' </summary>
     Public Sub Choosing(ByVal file As String, ByVal action As Action)
         WithDialogs(Sub(dialog)
                         Dim controls As IEnumerable(Of Control) = Descendants(dialog).ToList()
-                        controls.Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
-                        CType(controls.First(Function(c) TypeOf c Is Button And c.Text = "Open"), Button).PerformClick()
+                        Dim press As String() = {"Cancel"}
+                        If file IsNot Nothing Then
+                            controls.Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = file
+                            press = {"Open", "Save"}
+                        End If
+                        CType(controls.First(Function(c) TypeOf c Is Button And press.Contains(c.Text)), Button).PerformClick()
                     End Sub, action)
     End Sub
 

@@ -143,7 +143,7 @@ Namespace Gestures
             'If the horizontal movement is large enough, determine going left or right
             'and flag the other direction
             If Math.Abs(horizontalVariance) > DEFAULT_HYSTERESIS_PIXELS Then
-                isMovingRight = (horizontalVariance > 0)
+                isMovingRight = (horizontalVariance < 0)
                 isMovingLeft = Not isMovingRight
             End If
             'If the gesture reflects diagonal movement, determine if there is a
