@@ -112,16 +112,8 @@ Module Misc
         SearchStr = Main.txtSrc.Text
         SearchStr = Trim(SearchStr)
         ' UrlEncode escapes &, # and + and turns each space into +, so a trimmed "new york" becomes
-        ' "new+york" and "a  b" becomes "a++b"; the loop below then finds no space.
+        ' "new+york" and "a  b" becomes "a++b".
         SearchStr = Net.WebUtility.UrlEncode(SearchStr)
-
-        If InStr(SearchStr, " ") Then
-
-            While Not InStr(SearchStr, " ") = 0
-                SearchStr = SearchStr.Replace(" ", "+")
-            End While
-
-        End If
 
         ' The index follows the order items are added in MakeIconCombo; with nothing selected it
         ' is -1 and no tab opens.
