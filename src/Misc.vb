@@ -253,13 +253,13 @@ Module Misc
     Public WithEvents GestureFilter As GestureFilter
 
     ' Filter the mouse gestures, then read them and ...
-    Public Sub GestureFilter_MouseGesture(ByVal sender As Object, ByVal args As GestureEventArgs) Handles GestureFilter.Gestures
-        GestureType(args.GestureType)
+    Public Sub GestureFilter_MouseGesture(ByVal sender As Object, ByVal args As GestureEventArgs) Handles GestureFilter.MouseGesture
+        PerformGesture(args.GestureType)
         ' Okay, we have caught the gesture, so don't dispatch it to others...
         args.AcceptGesture = True
     End Sub
 
-    Public Sub GestureType(ByVal gesture As GestureType)
+    Public Sub PerformGesture(ByVal gesture As GestureType)
         Dim xBrowser As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(Main.ctlTab.SelectedTab)
         ' A value of 0 means no gesture has been seen yet; both answers store 1 so the question is
         ' asked only once.

@@ -34,7 +34,7 @@ Public Class GestureTests
                      Answering(DialogResult.Yes, Sub() Drag(New Point(500, 300), New Point(300, 300))))
         Run(Sub()
                 Dim reported As New List(Of Gestures.GestureType)
-                AddHandler Misc.GestureFilter.Gestures, Sub(sender, args) reported.Add(args.GestureType)
+                AddHandler Misc.GestureFilter.MouseGesture, Sub(sender, args) reported.Add(args.GestureType)
                 Assert.Equal(Url(PageA), Browser.LocationURL)
                 Drag(New Point(300, 300), New Point(500, 300))
                 Assert.Equal(Url(PageB), Browser.LocationURL)

@@ -4,18 +4,18 @@ Namespace Gestures
     Public Delegate Sub GestureEventHandler(ByVal sender As Object, ByVal e As GestureEventArgs)
     ''' <summary>
     ''' Watches application messages before they are dispatched. A right-button drag is recorded as
-    ''' cursor points, the drag is classified on release, and Gestures is raised when the result is
+    ''' cursor points, the drag is classified on release, and MouseGesture is raised when the result is
     ''' in the enabled mask.
     ''' </summary>
     Public Class GestureFilter
         Implements IMessageFilter
-        Public Event Gestures As GestureEventHandler
+        Public Event MouseGesture As GestureEventHandler
         Private Const WM_ACTIVATE As Integer = 6
         Private Const WM_RBUTTONDOWN As Integer = &H204
         Private Const WM_MOUSEMOVE As Integer = &H200
         Private Const WM_RBUTTONUP As Integer = &H205
         Private Const DEFAULT_HYSTERESIS_PIXELS As Integer = 8
-        Protected hysteria As Integer = DEFAULT_HYSTERESIS_PIXELS
+        Protected hysteresis As Integer = DEFAULT_HYSTERESIS_PIXELS
         <DllImport("user32", CharSet:=CharSet.Auto, SetLastError:=True, EntryPoint:="PostMessage")> _
         Private Shared Function PostMessage(ByVal hwnd As System.IntPtr, _
         ByVal wMsg As Integer, ByVal wParam As Integer, _
@@ -195,7 +195,7 @@ Namespace Gestures
                     Dim myGestureEventArgs As New GestureEventArgs(recordGesture, tempBegin, tempEnd)
                     ' Handlers run synchronously inside the message filter. AcceptGesture is read
                     ' after all of them return.
-                    RaiseEvent Gestures(Me, myGestureEventArgs)
+                    RaiseEvent MouseGesture(Me, myGestureEventArgs)
                     'Determine whether the end point is to supress the contextmenu event
                     returnValue = myGestureEventArgs.AcceptGesture
                 End If
@@ -221,7 +221,7 @@ Namespace Gestures
             'Iterate through the collected points keeping track of how many fall
             'above and below the beginning-ending line
             Dim exceededCounter As Integer = 0
-            Dim achedCounter As Integer = 0
+            Dim notExceededCounter As Integer = 0
             Dim currentPoint As System.Drawing.Point
             Dim tempResult As Integer
             For Each currentPoint In GestureArray
@@ -231,24 +231,24 @@ Namespace Gestures
                 tempResult = CInt(((currentPoint.X - Beginning.X) * (Beginning.Y - Ending.Y)) / _
                 (Beginning.X - Ending.X) + Beginning.Y)
                 ' A larger Y is lower on screen. Ties, including the start and end points
-                ' themselves, count toward achedCounter.
+                ' themselves, count toward notExceededCounter.
                 If currentPoint.Y > tempResult Then
                     exceededCounter += 1
                 Else
-                    achedCounter += 1
+                    notExceededCounter += 1
                 End If
             Next
             'The decision is based on the directions and the point counts
             If Up Then
                 If Left Then
                     ' Equal counts fall to the second choice in each pair.
-                    If exceededCounter > achedCounter Then
+                    If exceededCounter > notExceededCounter Then
                         returnValue = GestureType.LeftAndUp
                     Else
                         returnValue = GestureType.UpAndLeft
                     End If
                 Else
-                    If exceededCounter > achedCounter Then
+                    If exceededCounter > notExceededCounter Then
                         returnValue = GestureType.RightAndUp
                     Else
                         returnValue = GestureType.UpAndRight
@@ -256,13 +256,13 @@ Namespace Gestures
                 End If
             ElseIf Down Then
                 If Left Then
-                    If exceededCounter > achedCounter Then
+                    If exceededCounter > notExceededCounter Then
                         returnValue = GestureType.DownAndLeft
                     Else
                         returnValue = GestureType.LeftAndDown
                     End If
                 Else
-                    If exceededCounter > achedCounter Then
+                    If exceededCounter > notExceededCounter Then
                         returnValue = GestureType.DownAndRight
                     Else
                         returnValue = GestureType.RightAndDown
