@@ -193,8 +193,7 @@ Public Class AppSubsAndFunctions
     Public Sub DeleteCookies()
         Dim yn As String
         yn = MsgBox("Are you sure you want to delete all cookies?", MsgBoxStyle.OkCancel)
-        ' MsgBox returns 1 for OK.
-        If yn = 1 Then
+        If yn = MsgBoxResult.Ok Then
             delCookies()
         Else
             Exit Sub

@@ -344,7 +344,7 @@ Partial Public Class Main
 
         StopMogul()
         'Update the Statusbar to show completion
-        StatusBar1.Panels(1).Text = browser.LocationName.ToString
+        SPanel1.Text = browser.LocationName.ToString
 
     End Sub
 #End Region
@@ -406,46 +406,46 @@ Partial Public Class Main
                 ' get a bitmap icon
                 Dim bmp As New Bitmap(iList1.Images.Item(5))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  No Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  No Security"
                 ' mixed security
             Case 1
                 ' get a bitmap icon
                 Dim bmp As New Bitmap(iList1.Images.Item(5))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  Mixed Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  Mixed Security"
                 ' unknown
             Case 2
                 ' get a bitmap icon
                 Dim bmp As New Bitmap(iList1.Images.Item(5))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  Unknown Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  Unknown Security"
                 ' 40
             Case 3
                 Dim bmp As New Bitmap(iList1.Images.Item(6))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  40Bit Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  40Bit Security"
                 ' 56
             Case 4
                 Dim bmp As New Bitmap(iList1.Images.Item(6))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  56Bit Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  56Bit Security"
                 ' fortezza
             Case 5
                 Dim bmp As New Bitmap(iList1.Images.Item(6))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  Fortezza Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  Fortezza Security"
                 ' 128
             Case 6
                 Dim bmp As New Bitmap(iList1.Images.Item(6))
                 Dim myIcon As Icon = Icon.FromHandle(bmp.GetHicon)
-                StatusBar1.Panels(2).Icon = myIcon
-                StatusBar1.Panels(2).Text = "  128Bit Security"
+                SPanel2.Icon = myIcon
+                SPanel2.Text = "  128Bit Security"
         End Select
         Catch ex As Exception
 
@@ -486,7 +486,7 @@ Partial Public Class Main
             ieMenuPoint = browser.Document
 
             ' The same Nothing value is passed as both the input and the output argument.
-            ieMenuPoint.Exec(cmdGUID, 2, 0, oValue, oValue)
+            ieMenuPoint.Exec(cmdGUID, MiscCommandTarget.ViewSource, 0, oValue, oValue)
 
         Catch
             ' Any failure reaches the caller as a plain Exception that carries only the message.
@@ -505,7 +505,7 @@ Partial Public Class Main
             browser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
             ieMenuPoint = browser.Document
 
-            ieMenuPoint.Exec(cmdGUID, 1, 0, oValue, oValue)
+            ieMenuPoint.Exec(cmdGUID, MiscCommandTarget.Find, 0, oValue, oValue)
 
         Catch
             Throw New Exception(Err.GetException.Message)
@@ -527,7 +527,7 @@ Partial Public Class Main
             browser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
             ieMenuPoint = browser.Document
 
-            ieMenuPoint.Exec(cmdGUID, 3, 0, oValue, oValue)
+            ieMenuPoint.Exec(cmdGUID, MiscCommandTarget.Options, 0, oValue, oValue)
 
         Catch
         End Try

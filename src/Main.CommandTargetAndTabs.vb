@@ -40,10 +40,7 @@ Partial Public Class Main
         TCHT_NOWHERE = 1
         TCHT_ONITEMICON = 2
         TCHT_ONITEMLABEL = 4
-        ''' <summary>
-        ''' This is ONITEMICON Or ONITEMLABEL, 2 Or 4 = 6.
-        ''' </summary>
-        TCHT_ONITEM = 6
+        TCHT_ONITEM = TCHT_ONITEMICON Or TCHT_ONITEMLABEL
     End Enum
 
 
