@@ -77,13 +77,9 @@ Public Class AppSubsAndFunctions
 
     Public Function getlink() As String
         Dim l As String = ""
-        Dim X As Integer
         ' Worked example of the offsets below: l = <a href="/x">...
         l = Browser.Document.ActiveElement.OuterHtml.TrimStart("")
-        X = Len(l.ToString())
-        X = X - 4
-        Dim n As String = Left(l, X)
-        Dim sX As String = l.IndexOf("href=")
+        Dim sX As Integer = l.IndexOf("href=")
         ' IndexOf is 0-based and Mid is 1-based. For the example, IndexOf gives 3 and sX becomes
         ' 10, so Mid starts at the / just after href=".
         sX = sX + 7

@@ -36,12 +36,9 @@ Public Class ComboIcon
         e.DrawBackground()              'Draw Background of ComboBox Items
         e.DrawFocusRectangle()          'Draw Bounds of ComboBox Items
 
-        Dim ComboBoxIconItem As New ComboBoxIconItem
-        Dim VSize As New Size
-        Dim ItemR As New Rectangle
-
-        VSize = Me.ImageList.ImageSize
-        ItemR = e.Bounds                 'Hold our item's bounds
+        Dim ComboBoxIconItem As ComboBoxIconItem
+        Dim VSize As Size = Me.ImageList.ImageSize
+        Dim ItemR As Rectangle = e.Bounds                 'Hold our item's bounds
 
         Try
             ' An item that is not a ComboBoxIconItem makes CType throw, and the Catch then draws

@@ -194,10 +194,7 @@ Partial Public Class Main
     ''' </summary>
     Private Sub Xbar_ItemClick(ByVal Sender As Object, ByVal args As vbAccelerator.Components.Controls.ExplorerBarItemClickEventArgs)
 
-
-        Dim tmpTAG As Object = args.Item.Tag
-
-        Select Case tmpTAG
+        Select Case args.Item.Tag
             Case "browser_options"
                 MainOptions.Show()
                 ' The first radio button is selected each time the form is opened from this link,
@@ -226,8 +223,7 @@ Partial Public Class Main
             Case "delete_cookies"
                 ASF.DeleteCookies()
             Case "new_tab"
-                Dim sPage As String = ASF.GetStartPage()
-                ASF.NewTabPage(sPage)
+                ASF.NewTabPage(ASF.GetStartPage())
             Case "close_tab"
                 ' The last remaining tab is never closed, so at least one tab always stays open.
                 If ctlTab.TabPages.Count = 1 Then
@@ -539,9 +535,6 @@ Partial Public Class Main
         Dim shell As New SHDocVw.ShellUIHelper
         Dim browser As AxSHDocVw.AxWebBrowser
         Try
-            Dim oEmpty
-            oEmpty = Nothing
-
             browser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
 
             ' Adds the current tab's URL to the desktop as a "website" component. Errors are shown

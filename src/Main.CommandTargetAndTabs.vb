@@ -57,8 +57,8 @@ Partial Public Class Main
 
             ' Any failure, such as no browser on the selected tab, is shown in a message box
             ' instead of being thrown.
-            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
-            axToolStripPageSetup.ExecWB(SHDocVw.OLECMDID.OLECMDID_PAGESETUP, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
+            Dim browser As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
+            browser.ExecWB(SHDocVw.OLECMDID.OLECMDID_PAGESETUP, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
 
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Information)
@@ -70,8 +70,8 @@ Partial Public Class Main
     Private Sub PageProperties()
         Try
 
-            Dim axToolStripPageSetup As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
-            axToolStripPageSetup.ExecWB(SHDocVw.OLECMDID.OLECMDID_PROPERTIES, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
+            Dim browser As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(ctlTab.SelectedTab)
+            browser.ExecWB(SHDocVw.OLECMDID.OLECMDID_PROPERTIES, SHDocVw.OLECMDEXECOPT.OLECMDEXECOPT_DODEFAULT)
 
         Catch ex As Exception
             MsgBox(ex.Message.ToString, MsgBoxStyle.Information)

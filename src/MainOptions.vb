@@ -50,8 +50,7 @@ Public Class MainOptions
             cbxHPage.Visible = True
             txtHomePage.Visible = True
             cbxEnableGestures.Visible = True
-            ' This reads as (Checked = False) = True, which means the box is unchecked.
-            If cbxHPage.Checked = False = True Then
+            If cbxHPage.Checked = False Then
                 txtHomePage.Text = ASF.GetStartPage
             Else
                 txtHomePage.Text = String.Empty
@@ -135,7 +134,7 @@ Public Class MainOptions
                 Dim bwsr As AxSHDocVw.AxWebBrowser = ASF.GetCurrentBrowser(Main.ctlTab.SelectedTab)
                 txtHomePage.Text = bwsr.Document.url
             End If
-        ElseIf cbxHPage.Checked = False = True Then
+        ElseIf cbxHPage.Checked = False Then
             txtHomePage.Text = ASF.GetStartPage
         End If
     End Sub

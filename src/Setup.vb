@@ -30,12 +30,10 @@ Public Class Setup
                 My.Computer.Registry.SetValue(Misc.DEC.AppRegKey, "BlockPopups", 0)
 
                 ' The list files are created empty only when absent, so existing lists are kept.
-                Dim exists As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\AdList.dat")
-                If Not exists Then
+                If Not My.Computer.FileSystem.FileExists(Application.StartupPath & "\AdList.dat") Then
                     My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\AdList.dat", String.Empty, False)
                 End If
-                Dim exists2 As Boolean = My.Computer.FileSystem.FileExists(Application.StartupPath & "\blacklist.dat")
-                If Not exists2 Then
+                If Not My.Computer.FileSystem.FileExists(Application.StartupPath & "\blacklist.dat") Then
                     My.Computer.FileSystem.WriteAllText(Application.StartupPath & "\blacklist.dat", String.Empty, False)
                 End If
             End If
@@ -62,7 +60,7 @@ Public Class Setup
         If rt = 1 Then
             Main.mnuR2Me.Enabled = True
             My.Computer.Registry.SetValue(IEcontext & "Speak Selection", "", Application.StartupPath & "\scripts\talk.htm")
-            My.Computer.Registry.SetValue(IEcontext & "Speak Selection", "Contexts", (16))
+            My.Computer.Registry.SetValue(IEcontext & "Speak Selection", "Contexts", 16)
         End If
 
         Dim Soba As Integer = My.Computer.Registry.GetValue(Misc.DEC.AppRegKey, "SOBA", Nothing)
@@ -89,12 +87,12 @@ Public Class Setup
         ' Contexts value.
         My.Computer.Registry.SetValue(IEcontext & "BlackList URL", "", Application.StartupPath & "\scripts\addurl2blacklist.htm")
         My.Computer.Registry.SetValue(IEcontext & "Remove All Images", "", Application.StartupPath & "\scripts\cleanimg.htm")
-        My.Computer.Registry.SetValue(IEcontext & "Remove All Images", "Contexts", (2))
+        My.Computer.Registry.SetValue(IEcontext & "Remove All Images", "Contexts", 2)
         My.Computer.Registry.SetValue(IEcontext & "HiLite Selection", "", Application.StartupPath & "\scripts\hilite.htm")
-        My.Computer.Registry.SetValue(IEcontext & "HiLite Selection", "Contexts", (16))
+        My.Computer.Registry.SetValue(IEcontext & "HiLite Selection", "Contexts", 16)
 
         My.Computer.Registry.SetValue(IEcontext & "HiLite All Matches", "", Application.StartupPath & "\scripts\hiliteall.htm")
-        My.Computer.Registry.SetValue(IEcontext & "HiLite All Matches", "Contexts", (16))
+        My.Computer.Registry.SetValue(IEcontext & "HiLite All Matches", "Contexts", 16)
 
         ' AndAlso binds tighter than Or, so this reads as (XP and "service pack 2") or (XP and
         ' "SP2"). The security options below load only in that case.

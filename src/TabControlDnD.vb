@@ -28,7 +28,6 @@ Public Class TabControlDnD
             Dim tp As TabPage = Me.GetTabPageFromXY(e.X, e.Y)
 
             If Not tp Is Nothing Then
-                Dim rect As Rectangle = Me.GetTabRect(Me.TabPages.IndexOf(tp))
                 If Me.TabPages.IndexOf(tp) < Me.TabPages.IndexOf(_TabPage) Then
                     Cursor = Cursors.PanWest
                 ElseIf Me.TabPages.IndexOf(tp) > Me.TabPages.IndexOf(_TabPage) Then
@@ -49,7 +48,6 @@ Public Class TabControlDnD
             Dim tp As TabPage = Me.GetTabPageFromXY(e.X, e.Y)
 
             If Not tp Is Nothing AndAlso Not tp.Equals(_TabPage) Then
-                Dim rect As Rectangle = Me.GetTabRect(Me.TabPages.IndexOf(tp))
                 If Me.TabPages.IndexOf(tp) < Me.TabPages.IndexOf(_TabPage) Then
                     ' After Remove, a tab to the left keeps its index, so the dragged tab lands
                     ' before it. A tab to the right drops by one, hence the +1. For example,

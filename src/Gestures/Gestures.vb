@@ -64,7 +64,7 @@ Namespace Gestures
                             Dim GestureLparam As Integer = &H7FFF7FFF
 
                             ' PostMessage is a Windows call, made only on Windows.
-                            If Environment.OSVersion.Platform = PlatformID.Win32NT Then PostMessage(m.HWnd, WM_RBUTTONUP, CInt(m.WParam.ToInt32), GestureLparam)
+                            If Environment.OSVersion.Platform = PlatformID.Win32NT Then PostMessage(m.HWnd, WM_RBUTTONUP, m.WParam.ToInt32, GestureLparam)
 
                         End If
 
@@ -153,13 +153,13 @@ Namespace Gestures
                 ' across and 10 down gives 8 > 7, which collapses to horizontal only. 70 and 10
                 ' gives exactly 7, which stays diagonal.
                 If Math.Abs(horizontalVariance) > Math.Abs(verticalVariance) Then
-                    If (Math.Abs(horizontalVariance) / (Math.Abs(verticalVariance) * 1.0)) > 7 Then
+                    If (Math.Abs(horizontalVariance) / Math.Abs(verticalVariance)) > 7 Then
                         'Deviation too far from vertical, use only horizontal direction
                         isMovingUp = False
                         isMovingDown = False
                     End If
                 Else
-                    If (Math.Abs(verticalVariance) / (Math.Abs(horizontalVariance) * 1.0)) > 7 Then
+                    If (Math.Abs(verticalVariance) / Math.Abs(horizontalVariance)) > 7 Then
                         'Deviation too far from horizontal, use only vertical direction
                         isMovingLeft = False
                         isMovingRight = False
