@@ -44,7 +44,7 @@ Partial Public Class Main
     End Enum
 
 
-    Partial Private Structure TCHITTESTINFO
+    Private Structure TCHITTESTINFO
         Public pt As Point
         Public flags As TCHITTESTFLAGS
     End Structure

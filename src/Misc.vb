@@ -302,9 +302,9 @@ Module Misc
                 Case Gestures.GestureType.DownAndLeft
                     Dim SayExit As Boolean
                     If DEC.SOBA = True And DEC.VoiceEnabled = True Then
-                        SayExit = 1
+                        SayExit = True
                     Else
-                        SayExit = 0
+                        SayExit = False
                     End If
                     If SayExit = True Then
                         SPK.Speak("Are you sure you want to exit the application? Say, yes, to exit or, no, not to exit the application.")
