@@ -36,19 +36,6 @@ Partial Public Class Main
         Public rgwz As [Char]
     End Structure
 
-    Private Enum TCHITTESTFLAGS As Integer
-        TCHT_NOWHERE = 1
-        TCHT_ONITEMICON = 2
-        TCHT_ONITEMLABEL = 4
-        TCHT_ONITEM = TCHT_ONITEMICON Or TCHT_ONITEMLABEL
-    End Enum
-
-
-    Private Structure TCHITTESTINFO
-        Public pt As Point
-        Public flags As TCHITTESTFLAGS
-    End Structure
-
 #End Region
 
     'WebBrowser Print

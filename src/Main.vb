@@ -11,22 +11,6 @@ Imports System.Diagnostics
 Partial Public Class Main
 
     Inherits System.Windows.Forms.Form
-    'region for API Calls
-#Region "API Calls"
-    '-------------------------------------------------------------------
-    'API Calls
-    'Checks if the ctx Click is on the Close Icon.
-    Private Const TCM_HITTEST As Int32 = &H130D
-    ''' <summary>
-    ''' TCM_HITTEST returns the zero-based index of the tab under the point in TCHITTESTINFO, or -1
-    ''' when the point is over no tab. The point must be in the tab control's client coordinates,
-    ''' not screen coordinates. The structure is passed ByRef so the control can write its flags
-    ''' field back.
-    ''' </summary>
-    <DllImport("USER32.DLL", EntryPoint:="SendMessage")> _
-    Private Shared Function SendMessage(ByVal hwnd As IntPtr, ByVal msg As Int32, ByVal wParam As IntPtr, ByRef lParam As TCHITTESTINFO) As Int32
-    End Function
-#End Region
     '-------------------------------------------------------------------
     'Variables
 #Region "Variables"
