@@ -286,20 +286,20 @@ Module Misc
             ' Visual Basic cases never fall through, so empty cases such as Up, LeftAndUp or
             ' RightAndDown do nothing.
             Select Case gesture
-                Case Gestures.GestureType.Up
-                Case Gestures.GestureType.Down
-                Case Gestures.GestureType.Right
+                Case GestureType.Up
+                Case GestureType.Down
+                Case GestureType.Right
                     If DEC.SOBA = True Then SPK.Speak("navigating forward")
                     xBrowser.GoForward()
-                Case Gestures.GestureType.Left
+                Case GestureType.Left
                     If DEC.SOBA = True Then SPK.Speak("navigating backward")
                     xBrowser.GoBack()
-                Case Gestures.GestureType.UpAndLeft
-                Case Gestures.GestureType.LeftAndUp
-                Case Gestures.GestureType.RightAndUp
-                Case Gestures.GestureType.UpAndRight
+                Case GestureType.UpAndLeft
+                Case GestureType.LeftAndUp
+                Case GestureType.RightAndUp
+                Case GestureType.UpAndRight
                     System.Diagnostics.Process.Start(Application.StartupPath & "\ultra browse.exe")
-                Case Gestures.GestureType.DownAndLeft
+                Case GestureType.DownAndLeft
                     Dim SayExit As Boolean
                     If DEC.SOBA = True And DEC.VoiceEnabled = True Then
                         SayExit = True
@@ -322,10 +322,10 @@ Module Misc
                             MsgBox("Be more careful with your mouse gestures next time..", MsgBoxStyle.Information)
                         End If
                     End If
-                Case Gestures.GestureType.LeftAndDown
-                Case Gestures.GestureType.RightAndDown
+                Case GestureType.LeftAndDown
+                Case GestureType.RightAndDown
                 ' This gesture ends the application without asking.
-                Case Gestures.GestureType.DownAndRight
+                Case GestureType.DownAndRight
                     End
                 Case Else
             End Select
